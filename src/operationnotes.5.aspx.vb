@@ -1,0 +1,231 @@
+#Region "Namespace"
+Imports System.Data
+Imports System.Web.Services
+Imports System.Web.Script.Serialization
+Imports DefaultValue
+Imports DataAccessLayer.DatabaseLayer
+Imports System.Web.UI.WebControls
+Imports System.Web.UI.HtmlControls
+Imports System.Web.UI
+Imports System.IO
+Imports System.Web
+Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Sysatro.CAS.Core
+Imports System.Net
+Imports System.Linq
+
+#End Region
+
+Partial Class EMR_OperationNotes
+    Inherits System.Web.UI.Page
+
+#Region "Page Variable"
+
+    Dim _genFn As GenFunction
+
+#End Region
+
+    Private Function GetImageFromUrl(ByVal Url As String) As Byte()
+        Using WC As New WebClient
+            Return WC.DownloadData(Url)
+        End Using
+    End Function
+
+    <WebMethod()>
+    Public Shared Function SetImage(url As String) As String
+        Dim imageBinary As String = "data:image/png;base64, " & System.Convert.ToBase64String(GetImageFromUrlWeb(url))
+        Return imageBinary
+    End Function
+
+    Public Shared Function GetImageFromUrlWeb(ByVal Url As String) As Byte()
+        Using WC As New WebClient
+            Return WC.DownloadData(Url)
+        End Using
+    End Function
+
+#Region "Save Image into shared folder"
+
+    Private Function SaveImage(ByVal PatientId As String _
+                               , ByVal ImageData As String _
+                               , ByVal FileName As String _
+                               , ByVal UniqueId As String) As String
+        Dim DtFilePath As DataTable
+        Dim _genFn As GenFunction
+        Dim ImageFileBinary As Byte()
+        Dim ImageBinaryType As String = ImageData.Substring(0, ImageData.IndexOf(","))
+        ImageData = ImageData.Substring(ImageData.IndexOf(",") + 1)
+        _genFn = New GenFunction
+        ImageFileBinary = Convert.FromBase64String(ImageData)
+        Try
+            Dim ObjBll As New Cylaza.Sysatro.CAS.Domain.SettingsBLL
+            Dim hospital_settings As New Cylaza.Sysatro.CAS.Core.HospitalSettingsDto
+
+            Dim ObjpatFileBll As New Cylaza.Sysatro.CAS.Domain.PatientFileBLL
+            hospital_settings = ObjBll.GetHospitalSettings()
+
+            DtFilePath = ObjpatFileBll.GetScannedFilePath(PatientId)
+
+            Dim ftpImagePath, UnquieFileNameOp, filePath, ftpUserName, ftpPassword As String
+
+            If DtFilePath.Rows.Count > 0 Then
+                ftpImagePath = IIf(IsDBNull(DtFilePath.Rows(0).Item("SFC_FTPPATH")), "", DtFilePath.Rows(0).Item("SFC_FTPPATH"))
+                ftpUserName = IIf(IsDBNull(DtFilePath.Rows(0).Item("SFC_FTPPATHUSNAME")), "", DtFilePath.Rows(0).Item("SFC_FTPPATHUSNAME"))
+                ftpPassword = IIf(IsDBNull(DtFilePath.Rows(0).Item("SFC_FTPPATHPWD")), "", DtFilePath.Rows(0).Item("SFC_FTPPATHPWD"))
+            Else
+                ftpImagePath = hospital_settings.FtpImagePath
+                ftpUserName = hospital_settings.FtpUserName
+                ftpPassword = hospital_settings.FtpPassword
+            End If
+            If ftpImagePath = "" Then
+                ftpImagePath = hospital_settings.FtpImagePath
+                ftpUserName = hospital_settings.FtpUserName
+                ftpPassword = hospital_settings.FtpPassword
+            End If
+
+            UnquieFileNameOp = UniqueId & "_" & Date.Now.ToString("yyyyMMddhhmmss") & Rnd(4000) & ".png"
+
+            filePath = ""
+            If FileName = "" Then
+                filePath = "/" & PatientId & "/OperationImages/" & UnquieFileNameOp
+            Else
+                filePath = "/" & PatientId & "/OperationImages/" & FileName
+            End If
+
+            If _genFn.FtpCreateFolder(ftpImagePath, ftpUserName, ftpPassword, "/" & PatientId & "/OperationImages") Then
+                If _genFn.FtpUploadFile(ImageFileBinary, ftpImagePath & filePath, ftpUserName, ftpPassword) Then
+                    If FileName = "" Then
+                        Return UnquieFileNameOp
+                    Else
+                        Return FileName
+                    End If
+                Else
+                    Return ""
+                End If
+            End If
+        Catch ex As Exception
+            _genFn.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            Return ""
+        Finally
+
+        End Try
+        Return ""
+    End Function
+
+#End Region
+
+
+#Region "Button Event"
+
+    Protected Sub btnImage_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnImage.ServerClick
+        LoadImages()
+    End Sub
+
+    Public Sub loadDrawingImages()
+
+        Dim dtImage As DataTable
+        Dim item As Integer
+        Dim genFn As GenFunction
+        Try
+            dtImage = New DataTable
+            dtImage.Columns.Add("imagesrc")
+            dtImage.Columns.Add("Slno")
+            dtImage.Columns.Add("FileName")
+            For item = 0 To rptImage.Items.Count - 1
+
+                If hdnImageSlno.Value = CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value Then
+                    _genFn.RunScript(Me, "ShowError('Warning','Image already added');", True)
+                    RunScript("$('.ImgDraw').removeAttr('data-init');", True)
+                    Exit Sub
+                End If
+
+                If CType(CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden), HtmlInputHidden).Value.Trim() <> "" Then
+                    dtImage.Rows.Add(CType(CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden), HtmlInputHidden).Value, _
+                                     CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value, _
+                                     CType(CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden), HtmlInputHidden).Value)
+
+                Else
+                    dtImage.Rows.Add(CType(CType(rptImage.Items(item).FindControl("imgImagesData"), HtmlImage), HtmlImage).Attributes.Item("src"), _
+                                     CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value, _
+                                     CType(CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden), HtmlInputHidden).Value)
+                End If
+
+            Next
+            dtImage.Rows.Add(hdnSelectedSrc.Value, hdnImageSlno.Value, "")
+            dtImage.AcceptChanges()
+            rptImage.DataSource = dtImage
+            rptImage.DataBind()
+            RunScript("$('.ImgDraw').removeAttr('data-init');", True)
+
+        Catch ex As Exception
+            genFn = New GenFunction
+            genFn.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+    Protected Sub btnLoadDraw_ServerClick(ByVal sender As Object, ByVal e As EventArgs) Handles btnLoadDraw.ServerClick
+        loadDrawingImages()
+    End Sub
+
+    Protected Sub rptImage_ItemCommand(source As Object, e As RepeaterCommandEventArgs) Handles rptImage.ItemCommand
+        Dim item As Integer
+        Dim _genFn As GenFunction
+        Dim dtImage As DataTable
+        Try
+            If e.CommandName = "DeleteRow" Then
+                dtImage = New DataTable
+                dtImage.Columns.Add("imagesrc")
+                dtImage.Columns.Add("Slno")
+                dtImage.Columns.Add("FileName")
+                For item = 0 To rptImage.Items.Count - 1
+                    If e.CommandArgument.ToString().Trim() <> CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value Then
+                        If CType(CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden), HtmlInputHidden).Value.Trim() <> "" Then
+                            dtImage.Rows.Add(CType(CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden), HtmlInputHidden).Value, _
+                                             CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value, _
+                                             CType(CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden), HtmlInputHidden).Value)
+
+                        Else
+                            dtImage.Rows.Add(CType(CType(rptImage.Items(item).FindControl("imgImagesData"), HtmlImage), HtmlImage).Attributes.Item("src"), _
+                                             CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value, _
+                                             CType(CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden), HtmlInputHidden).Value)
+                        End If
+
+                    End If
+                Next
+                dtImage.AcceptChanges()
+                rptImage.DataSource = dtImage
+                rptImage.DataBind()
+                RunScript("$('.ImgDraw').removeAttr('data-init');", True)
+            End If
+        Catch ex As Exception
+            _genFn = New GenFunction
+            _genFn.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+
+
+    End Sub
+
+    Public Sub CheckAttachRights()
+        Dim Menu_BLL As New Cylaza.Sysatro.CAS.Domain.MenuBLL
+        Dim dt As New DataTable
+        Try
+
+            hdnRights.Value = "N"
+            dt = Menu_BLL.GetUserMenuData(Session("HoCode"), Session("UserCode"), Session("UserName"), _
+                                          "WE", "S", "")
+
+            If dt.Rows.Count > 0 Then
+                Dim data() As DataRow = dt.Select("CMENU_UNIQUEID='OPERATION_TEMPLATEIMAGE_ATTACH'")
+                If data.Length > 0 Then
+                    hdnRights.Value = "Y"
+                End If
+            End If
+
+        Catch ex As Exception
+            Dim genFn As New GenFunction
+            genFn.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+        End Try
+    End Sub
+
+#End Region
+
+End Class
