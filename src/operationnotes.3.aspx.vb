@@ -1,8 +1,8 @@
-Imports Cylaza.Sysatro.CAS.Domain
+Imports Cylaza.Mediware.CAS.Domain
 Imports System.Web.Services
 Imports System.IO
 Imports System.Data.SqlClient
-Imports Cylaza.Sysatro.CAS.Core
+Imports Cylaza.Mediware.CAS.Core
 Imports System.Web.HttpContext
 Imports System.Web
 Imports System.Web.UI

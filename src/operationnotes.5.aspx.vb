@@ -9,8 +9,8 @@ Imports System.Web.UI.HtmlControls
 Imports System.Web.UI
 Imports System.IO
 Imports System.Web
-Imports Cylaza.Sysatro.CAS.Domain
-Imports Cylaza.Sysatro.CAS.Core
+Imports Cylaza.Mediware.CAS.Domain
+Imports Cylaza.Mediware.CAS.Core
 Imports System.Net
 Imports System.Linq
 
@@ -57,10 +57,10 @@ Partial Class EMR_OperationNotes
         _genFn = New GenFunction
         ImageFileBinary = Convert.FromBase64String(ImageData)
         Try
-            Dim ObjBll As New Cylaza.Sysatro.CAS.Domain.SettingsBLL
-            Dim hospital_settings As New Cylaza.Sysatro.CAS.Core.HospitalSettingsDto
+            Dim ObjBll As New Cylaza.Mediware.CAS.Domain.SettingsBLL
+            Dim hospital_settings As New Cylaza.Mediware.CAS.Core.HospitalSettingsDto
 
-            Dim ObjpatFileBll As New Cylaza.Sysatro.CAS.Domain.PatientFileBLL
+            Dim ObjpatFileBll As New Cylaza.Mediware.CAS.Domain.PatientFileBLL
             hospital_settings = ObjBll.GetHospitalSettings()
 
             DtFilePath = ObjpatFileBll.GetScannedFilePath(PatientId)
@@ -205,7 +205,7 @@ Partial Class EMR_OperationNotes
     End Sub
 
     Public Sub CheckAttachRights()
-        Dim Menu_BLL As New Cylaza.Sysatro.CAS.Domain.MenuBLL
+        Dim Menu_BLL As New Cylaza.Mediware.CAS.Domain.MenuBLL
         Dim dt As New DataTable
         Try
 

@@ -161,7 +161,7 @@ Namespace ASP
             UpdatePanel5 = panel
             panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control150))
             panel.ID = "UpdatePanel5"
-            DirectCast(panel, IAttributeAccessor).SetAttribute("style", "width: 97%;")
+            TryCast(CObj(panel), IAttributeAccessor)?.SetAttribute("style", "width: 97%;")
             __BuildControl__control151(panel.Triggers)
             result = panel
             Return result
@@ -495,7 +495,7 @@ Namespace ASP
             UpdatePanel8 = panel
             panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control154))
             panel.ID = "UpdatePanel8"
-            DirectCast(panel, IAttributeAccessor).SetAttribute("style", "width: 100%;")
+            TryCast(CObj(panel), IAttributeAccessor)?.SetAttribute("style", "width: 100%;")
             result = panel
             Return result
         End Function

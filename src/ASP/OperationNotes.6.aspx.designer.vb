@@ -240,7 +240,7 @@ Partial Public Class emr_operationnotes_aspx
         UpdatePanel7 = ctrl
         ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control167))
         ctrl.ID = "UpdatePanel7"
-        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 100%;")
+        TryCast(CObj(ctrl), IAttributeAccessor)?.SetAttribute("style", "width: 100%;")
         __BuildControl__control176(ctrl.Triggers)
         Return ctrl
     End Function
@@ -387,7 +387,7 @@ Partial Public Class emr_operationnotes_aspx
         UpdatePanel6 = ctrl
         ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control178))
         ctrl.ID = "UpdatePanel6"
-        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 100%;")
+        TryCast(CObj(ctrl), IAttributeAccessor)?.SetAttribute("style", "width: 100%;")
         Return ctrl
     End Function
 

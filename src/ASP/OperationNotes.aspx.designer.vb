@@ -206,14 +206,6 @@ Partial Public Class emr_operationnotes_aspx
 
     End Function
 
-    '''<summary>
-    '''rptSurgeon control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents rptSurgeon As Global.System.Web.UI.WebControls.Repeater
     Private Sub __BuildControl__control37(ByVal __ctrl As System.Web.UI.Control)
 
         Dim __parser As System.Web.UI.IParserAccessor
@@ -454,14 +446,6 @@ Partial Public Class emr_operationnotes_aspx
 
     End Function
 
-    '''<summary>
-    '''RptAssistants control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents RptAssistants As Global.System.Web.UI.WebControls.Repeater
 
     Private Function __BuildControlTxtScrubNurse() As System.Web.UI.HtmlControls.HtmlInputText
         Dim __ctrl As System.Web.UI.HtmlControls.HtmlInputText
@@ -491,14 +475,6 @@ Partial Public Class emr_operationnotes_aspx
 
     End Function
 
-    '''<summary>
-    '''TxtScrubNurse control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents TxtScrubNurse As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     Private Function __BuildControlBtnScrub() As System.Web.UI.HtmlControls.HtmlInputButton
         Dim __ctrl As System.Web.UI.HtmlControls.HtmlInputButton
@@ -536,14 +512,6 @@ Partial Public Class emr_operationnotes_aspx
 
     End Function
 
-    '''<summary>
-    '''BtnScrub control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents BtnScrub As Global.System.Web.UI.HtmlControls.HtmlInputButton
 
     Private Function __BuildControlTxtCirculating() As System.Web.UI.HtmlControls.HtmlInputText
         Dim __ctrl As System.Web.UI.HtmlControls.HtmlInputText
@@ -573,14 +541,6 @@ Partial Public Class emr_operationnotes_aspx
 
     End Function
 
-    '''<summary>
-    '''TxtCirculating control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents TxtCirculating As Global.System.Web.UI.HtmlControls.HtmlInputText
 
     Private Function __BuildControlBtnCirculating() As System.Web.UI.HtmlControls.HtmlInputButton
         Dim __ctrl As System.Web.UI.HtmlControls.HtmlInputButton
@@ -618,14 +578,6 @@ Partial Public Class emr_operationnotes_aspx
 
     End Function
 
-    '''<summary>
-    '''BtnCirculating control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents BtnCirculating As Global.System.Web.UI.HtmlControls.HtmlInputButton
     Private Sub __BuildControl__control44(ByVal __ctrl As System.Web.UI.Control)
 
         Dim __parser As System.Web.UI.IParserAccessor
@@ -866,14 +818,6 @@ Partial Public Class emr_operationnotes_aspx
 
     End Function
 
-    '''<summary>
-    '''RptScrub control.
-    '''</summary>
-    '''<remarks>
-    '''Auto-generated field.
-    '''To modify move field declaration from designer file to code-behind file.
-    '''</remarks>
-    Protected WithEvents RptScrub As Global.System.Web.UI.WebControls.Repeater
     Private Sub __BuildControl__control51(ByVal __ctrl As System.Web.UI.Control)
 
         Dim __parser As System.Web.UI.IParserAccessor

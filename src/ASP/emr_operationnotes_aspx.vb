@@ -1,3 +1,4 @@
+Imports System.Globalization
 Imports System.Web.UI
 Imports System.Web.UI.HtmlControls
 Imports System.Web.UI.WebControls
@@ -152,7 +153,7 @@ Partial Public Class emr_operationnotes_aspx
         ' once, so the controls inside it can be used directly as page fields.
         ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control113))
         ctrl.ID = "UpdatePanel3"
-        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 97%;")
+        TryCast(CObj(ctrl), IAttributeAccessor)?.SetAttribute("style", "width: 97%;")
         __BuildControl__control143(ctrl.Triggers)
         Return ctrl
     End Function
@@ -213,7 +214,7 @@ Partial Public Class emr_operationnotes_aspx
         UpdatePanel4 = ctrl
         ctrl.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control146))
         ctrl.ID = "UpdatePanel4"
-        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 97%;")
+        TryCast(CObj(ctrl), IAttributeAccessor)?.SetAttribute("style", "width: 97%;")
         __BuildControl__control147(ctrl.Triggers)
         Return ctrl
     End Function
@@ -470,6 +471,368 @@ Partial Public Class emr_operationnotes_aspx
         ctrl.Disabled = True
         CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 95%")
         ctrl.MaxLength = 100
+        Return ctrl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControl__control129() As HtmlInputHidden
+        Dim hidden As New HtmlInputHidden()
+        hidden.TemplateControl = Me
+        hidden.ID = "rptWoundCode"
+        CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
+        AddHandler hidden.DataBinding, AddressOf __DataBinding__control129
+        Return hidden
+    End Function
+
+    Public Sub __DataBinding__control129(ByVal sender As Object, ByVal e As EventArgs)
+        Dim hidden As HtmlInputHidden = CType(sender, HtmlInputHidden)
+        Dim item As RepeaterItem = CType(hidden.BindingContainer, RepeaterItem)
+        hidden.Value = Convert.ToString(item.DataItem("WO_CODE"), CultureInfo.CurrentCulture)
+    End Sub
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControl__control130() As Label
+        Dim sutureLabel As New Label()
+        sutureLabel.TemplateControl = Me
+        sutureLabel.ApplyStyleSheetSkin(Me)
+        sutureLabel.ID = "LblStuture"
+        AddHandler sutureLabel.DataBinding, AddressOf __DataBinding__control130
+        Return sutureLabel
+    End Function
+
+    Public Sub __DataBinding__control130(ByVal sender As Object, ByVal e As EventArgs)
+        Dim sutureLabel As Label = CType(sender, Label)
+        Dim item As RepeaterItem = CType(sutureLabel.BindingContainer, RepeaterItem)
+        sutureLabel.Text = Convert.ToString(item.DataItem("SM_DESC"), CultureInfo.CurrentCulture)
+    End Sub
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControl__control131() As HtmlInputHidden
+        Dim hidden As New HtmlInputHidden()
+        hidden.TemplateControl = Me
+        hidden.ID = "RptStutureCode"
+        CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
+        AddHandler hidden.DataBinding, AddressOf __DataBinding__control131
+        Return hidden
+    End Function
+
+    Public Sub __DataBinding__control131(ByVal sender As Object, ByVal e As EventArgs)
+        Dim hidden As HtmlInputHidden = CType(sender, HtmlInputHidden)
+        Dim item As RepeaterItem = CType(hidden.BindingContainer, RepeaterItem)
+        hidden.Value = Convert.ToString(item.DataItem("SM_CODE"), CultureInfo.CurrentCulture)
+    End Sub
+
+    ''' <summary>
+    ''' The delete button of a wound row. Its argument joins the wound and suture codes, as
+    ''' RptWound_ItemCommand compares them.
+    ''' </summary>
+    <DebuggerNonUserCode()>
+    Private Function __BuildControl__control132() As ImageButton
+        Dim deleteButton As ImageButton = __BuildDeleteButton()
+        AddHandler deleteButton.DataBinding, AddressOf __DataBinding__control132
+        Return deleteButton
+    End Function
+
+    Public Sub __DataBinding__control132(ByVal sender As Object, ByVal e As EventArgs)
+        Dim deleteButton As ImageButton = CType(sender, ImageButton)
+        Dim item As RepeaterItem = CType(deleteButton.BindingContainer, RepeaterItem)
+        deleteButton.CommandArgument = Convert.ToString(item.DataItem("WO_CODE") & item.DataItem("SM_CODE"), CultureInfo.CurrentCulture)
+    End Sub
+
+    ''' <summary>
+    ''' The delete button of the wound and implant rows, as the markup gives it. The caller adds
+    ''' the binding of its argument.
+    ''' </summary>
+    <DebuggerNonUserCode()>
+    Private Function __BuildDeleteButton() As ImageButton
+        Dim deleteButton As New ImageButton()
+        deleteButton.TemplateControl = Me
+        deleteButton.ApplyStyleSheetSkin(Me)
+        deleteButton.ID = "imgDelete"
+        CType(deleteButton, IAttributeAccessor).SetAttribute("Style", "padding: 0px")
+        deleteButton.CssClass = "NewButton"
+        deleteButton.ImageUrl = "../Img/boxclose.png"
+        deleteButton.ToolTip = "Delete Row"
+        deleteButton.CommandName = "DeleteRow"
+        Return deleteButton
+    End Function
+
+    ''' <summary>
+    ''' One wound closure row: number and wound (control127, lblWound), its hidden code, the suture
+    ''' with its hidden code, then the delete button.
+    ''' </summary>
+    <DebuggerNonUserCode()>
+    Private Sub __BuildControl__control126(ByVal __ctrl As Control)
+        Dim parser As IParserAccessor = __ctrl
+        parser.AddParsedSubObject(__BuildControl__control127())
+        parser.AddParsedSubObject(__BuildControl__control128())
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        "))
+        parser.AddParsedSubObject(__BuildControl__control129())
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td style=""width: 43%;"">" & vbCrLf & "                                                        "))
+        parser.AddParsedSubObject(__BuildControl__control130())
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        "))
+        parser.AddParsedSubObject(__BuildControl__control131())
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td style=""width: 10%;"">" & vbCrLf & "                                                        "))
+        parser.AddParsedSubObject(__BuildControl__control132())
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                </tr>" & vbCrLf & "                                            "))
+    End Sub
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlRptWound() As Repeater
+        Dim rpt As New Repeater()
+        RptWound = rpt
+        rpt.TemplateControl = Me
+        ' Header and footer emit only whitespace; the table around the rows is in the page markup.
+        rpt.HeaderTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control125))
+        rpt.ItemTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control126))
+        rpt.FooterTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control125))
+        rpt.ID = "RptWound"
+        Return rpt
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlTxtImplants() As HtmlInputText
+        Dim input As New HtmlInputText()
+        TxtImplants = input
+        input.TemplateControl = Me
+        input.ID = "TxtImplants"
+        CType(input, IAttributeAccessor).SetAttribute("style", "width: 91%")
+        CType(input, IAttributeAccessor).SetAttribute("type", "text")
+        Return input
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlTxtSize() As HtmlInputText
+        Dim input As New HtmlInputText()
+        TxtSize = input
+        input.TemplateControl = Me
+        input.ID = "TxtSize"
+        CType(input, IAttributeAccessor).SetAttribute("type", "text")
+        CType(input, IAttributeAccessor).SetAttribute("style", "width: 90%")
+        input.MaxLength = 15
+        Return input
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlTxtNo() As HtmlInputText
+        Dim input As New HtmlInputText()
+        TxtNo = input
+        input.TemplateControl = Me
+        input.ID = "TxtNo"
+        CType(input, IAttributeAccessor).SetAttribute("type", "text")
+        CType(input, IAttributeAccessor).SetAttribute("style", "width: 90%")
+        input.MaxLength = 10
+        Return input
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlBtnImplants() As HtmlInputButton
+        Dim button As New HtmlInputButton()
+        BtnImplants = button
+        button.TemplateControl = Me
+        CType(button, IAttributeAccessor).SetAttribute("type", "Button")
+        button.Value = "Add"
+        button.ID = "BtnImplants"
+        CType(button, IAttributeAccessor).SetAttribute("style", "width: 36px;display:none;")
+        CType(button, IAttributeAccessor).SetAttribute("class", "NewButton")
+        Return button
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControl__control134() As DataBoundLiteralControl
+        Dim literal As New DataBoundLiteralControl(2, 1)
+        literal.TemplateControl = Me
+        literal.SetStaticString(0, vbCrLf & "                                                <tr>" & vbCrLf & "                                                    <td style=""width: 5%;"">" & vbCrLf & "                                                        ")
+        literal.SetStaticString(1, vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td style=""width: 30%;"">" & vbCrLf & "                                                        ")
+        AddHandler literal.DataBinding, AddressOf __DataBind__control134
+        Return literal
+    End Function
+
+    Public Sub __DataBind__control134(ByVal sender As Object, ByVal e As EventArgs)
+        Dim literal As DataBoundLiteralControl = CType(sender, DataBoundLiteralControl)
+        Dim item As RepeaterItem = CType(literal.BindingContainer, RepeaterItem)
+        literal.SetDataBoundString(0, Convert.ToString(item.ItemIndex + 1, CultureInfo.CurrentCulture))
+    End Sub
+
+    ''' <summary>
+    ''' The three labels of an implant row: lblImplants on IMPLANT_DESC, LblImplantsSize on SIZES
+    ''' and LblImplantsNo on TOTALNO.
+    ''' </summary>
+    <DebuggerNonUserCode()>
+    Private Function __BuildControl__control135(ByVal id As String) As Label
+        Dim implantLabel As New Label()
+        implantLabel.TemplateControl = Me
+        implantLabel.ApplyStyleSheetSkin(Me)
+        implantLabel.ID = id
+        AddHandler implantLabel.DataBinding, AddressOf __DataBinding__control135
+        Return implantLabel
+    End Function
+
+    Public Sub __DataBinding__control135(ByVal sender As Object, ByVal e As EventArgs)
+        Dim implantLabel As Label = CType(sender, Label)
+        Dim item As RepeaterItem = CType(implantLabel.BindingContainer, RepeaterItem)
+        Select Case implantLabel.ID
+            Case "lblImplants" : implantLabel.Text = Convert.ToString(item.DataItem("IMPLANT_DESC"), CultureInfo.CurrentCulture)
+            Case "LblImplantsSize" : implantLabel.Text = Convert.ToString(item.DataItem("SIZES"), CultureInfo.CurrentCulture)
+            Case Else : implantLabel.Text = Convert.ToString(item.DataItem("TOTALNO"), CultureInfo.CurrentCulture)
+        End Select
+    End Sub
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControl__control136() As HtmlInputHidden
+        Dim hidden As New HtmlInputHidden()
+        hidden.TemplateControl = Me
+        CType(hidden, IAttributeAccessor).SetAttribute("type", "hidden")
+        hidden.ID = "rptImplantsCode"
+        AddHandler hidden.DataBinding, AddressOf __DataBinding__control136
+        Return hidden
+    End Function
+
+    Public Sub __DataBinding__control136(ByVal sender As Object, ByVal e As EventArgs)
+        Dim hidden As HtmlInputHidden = CType(sender, HtmlInputHidden)
+        Dim item As RepeaterItem = CType(hidden.BindingContainer, RepeaterItem)
+        hidden.Value = Convert.ToString(item.DataItem("IMPLANT_CODE"), CultureInfo.CurrentCulture)
+    End Sub
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControl__control137() As ImageButton
+        Dim deleteButton As ImageButton = __BuildDeleteButton()
+        AddHandler deleteButton.DataBinding, AddressOf __DataBinding__control137
+        Return deleteButton
+    End Function
+
+    Public Sub __DataBinding__control137(ByVal sender As Object, ByVal e As EventArgs)
+        Dim deleteButton As ImageButton = CType(sender, ImageButton)
+        Dim item As RepeaterItem = CType(deleteButton.BindingContainer, RepeaterItem)
+        deleteButton.CommandArgument = Convert.ToString(item.DataItem("IMPLANT_CODE"), CultureInfo.CurrentCulture)
+    End Sub
+
+    <DebuggerNonUserCode()>
+    Private Sub __BuildControl__control133(ByVal __ctrl As Control)
+        Dim parser As IParserAccessor = __ctrl
+        parser.AddParsedSubObject(__BuildControl__control134())
+        parser.AddParsedSubObject(__BuildControl__control135("lblImplants"))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                        "))
+        parser.AddParsedSubObject(__BuildControl__control136())
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td style=""width: 27%;"">" & vbCrLf & "                                                        "))
+        parser.AddParsedSubObject(__BuildControl__control135("LblImplantsSize"))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td style=""width: 27%;"">" & vbCrLf & "                                                        "))
+        parser.AddParsedSubObject(__BuildControl__control135("LblImplantsNo"))
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                    <td style=""width: 10%; padding-left: 14px"">" & vbCrLf & "                                                        "))
+        parser.AddParsedSubObject(__BuildControl__control137())
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                    </td>" & vbCrLf & "                                                </tr>" & vbCrLf & "                                            "))
+    End Sub
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlRptImplants() As Repeater
+        Dim rpt As New Repeater()
+        RptImplants = rpt
+        rpt.TemplateControl = Me
+        rpt.HeaderTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control125))
+        rpt.ItemTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control133))
+        rpt.FooterTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control125))
+        rpt.ID = "RptImplants"
+        Return rpt
+    End Function
+
+    ''' <summary>
+    ''' The implants section: entry boxes for implant, size and number with their add button, then
+    ''' the list of implants in a scrolling table.
+    ''' </summary>
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlDivImplantsUsed() As HtmlGenericControl
+        Dim ctrl As New HtmlGenericControl("div")
+        DivImplantsUsed = ctrl
+        ctrl.ID = "DivImplantsUsed"
+        CType(ctrl, IAttributeAccessor).SetAttribute("style", "height: 143px; border-bottom-style: solid; border-bottom-color: rgb(226, 226, 226);")
+        Dim parser As IParserAccessor = ctrl
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    <table width=""100%"" class=""FormHeading"" style=""margin-top: 0%;"">" & vbCrLf & "                                        <tr>" & vbCrLf & "                                            <td style=""width: 5%;"">" & vbCrLf & "                                                Implants Used" & vbCrLf & "                                            </td>" & vbCrLf & "                                            <td style=""width: 30%;"">" & vbCrLf & "                                                "))
+        parser.AddParsedSubObject(__BuildControlTxtImplants())
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            </td>" & vbCrLf & "                                            <td style=""width: 27%;"">" & vbCrLf & "                                                "))
+        parser.AddParsedSubObject(__BuildControlTxtSize())
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            </td>" & vbCrLf & "                                            <td style=""width: 27%;"">" & vbCrLf & "                                                "))
+        parser.AddParsedSubObject(__BuildControlTxtNo())
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            </td>" & vbCrLf & "                                            <td style=""width: 10%;"">" & vbCrLf & "                                                "))
+        parser.AddParsedSubObject(__BuildControlBtnImplants())
+        parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                            </td>" & vbCrLf & "                                        </tr>" & vbCrLf & "                                        <tr>" & vbCrLf & "                                            <td colspan=""5"">" & vbCrLf & "                                                <div style=""height: 115px; overflow: auto; width: 100%"">" & vbCrLf & "                                                    <table width=""100%"">"))
+        parser.AddParsedSubObject(__BuildControlRptImplants())
+        parser.AddParsedSubObject(New LiteralControl("</table>" & vbCrLf & "                                                </div>" & vbCrLf & "                                            </td>" & vbCrLf & "                                        </tr>" & vbCrLf & "                                    </table>" & vbCrLf & "                                "))
+        Return ctrl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlChkSponge() As HtmlInputCheckBox
+        Dim ctrl As New HtmlInputCheckBox()
+        ChkSponge = ctrl
+        CType(ctrl, IAttributeAccessor).SetAttribute("type", "checkbox")
+        ctrl.ID = "ChkSponge"
+        Return ctrl
+    End Function
+
+    ''' <summary>
+    ''' The sponge count box takes digits and a dot only (numDotOnly in the page script).
+    ''' </summary>
+    <DebuggerNonUserCode()>
+    Private Function __BuildControltxtSpongeCount() As HtmlInputText
+        Dim ctrl As New HtmlInputText()
+        txtSpongeCount = ctrl
+        CType(ctrl, IAttributeAccessor).SetAttribute("type", "text")
+        ctrl.ID = "txtSpongeCount"
+        CType(ctrl, IAttributeAccessor).SetAttribute("class", "ClsTextClear")
+        ctrl.MaxLength = 5
+        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 10%")
+        CType(ctrl, IAttributeAccessor).SetAttribute("onkeypress", "return numDotOnly(event);")
+        Return ctrl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControltxtSpongeWhom() As HtmlInputText
+        Dim ctrl As New HtmlInputText()
+        txtSpongeWhom = ctrl
+        CType(ctrl, IAttributeAccessor).SetAttribute("type", "text")
+        ctrl.ID = "txtSpongeWhom"
+        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 59%")
+        ctrl.MaxLength = 100
+        Return ctrl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlChkAdmitted() As HtmlInputCheckBox
+        Dim ctrl As New HtmlInputCheckBox()
+        ChkAdmitted = ctrl
+        CType(ctrl, IAttributeAccessor).SetAttribute("type", "checkbox")
+        ctrl.ID = "ChkAdmitted"
+        Return ctrl
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlCmbTransfer() As HtmlSelect
+        Dim sel As New HtmlSelect()
+        CmbTransfer = sel
+        sel.ID = "CmbTransfer"
+        sel.Name = "CmbTransfer"
+        CType(sel, IAttributeAccessor).SetAttribute("style", "width: 80%")
+        Return sel
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlCmbRecovery() As HtmlSelect
+        Dim sel As New HtmlSelect()
+        CmbRecovery = sel
+        sel.ID = "CmbRecovery"
+        sel.Name = "CmbRecovery"
+        CType(sel, IAttributeAccessor).SetAttribute("style", "width: 85%")
+        Return sel
+    End Function
+
+    <DebuggerNonUserCode()>
+    Private Function __BuildControlTxtPreparedBy() As HtmlInputText
+        Dim ctrl As New HtmlInputText()
+        TxtPreparedBy = ctrl
+        CType(ctrl, IAttributeAccessor).SetAttribute("type", "text")
+        ctrl.Name = "TxtPreparedBy"
+        ctrl.ID = "TxtPreparedBy"
+        CType(ctrl, IAttributeAccessor).SetAttribute("style", "width: 83%")
         Return ctrl
     End Function
 

@@ -175,7 +175,7 @@ Partial Public Class emr_operationnotes_aspx
         UpdatePanel1 = panel
         panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf BuildUpdatePanel1Content))
         panel.ID = "UpdatePanel1"
-        CType(panel, IAttributeAccessor).SetAttribute("style", "width: 100%;")
+        TryCast(CObj(panel), IAttributeAccessor)?.SetAttribute("style", "width: 100%;")
         BuildUpdatePanel1Triggers(panel.Triggers)
         result = panel
         Return result

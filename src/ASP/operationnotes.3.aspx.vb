@@ -158,7 +158,7 @@ Partial Public Class emr_operationnotes_aspx
         ' controls inside do not exist until then.
         panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control76))
         panel.ID = "UpdatePanel2"
-        CType(panel, IAttributeAccessor).SetAttribute("style", "width: 97%;")
+        TryCast(CObj(panel), IAttributeAccessor)?.SetAttribute("style", "width: 97%;")
         ' Both triggers are registered on the panel itself. A save or a new note refreshes
         ' UpdatePanel2 only.
         __BuildControl__control110(panel.Triggers)
