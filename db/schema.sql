@@ -41,13 +41,13 @@ CREATE TABLE operation_notes (
     spec_code text, sentobiopsyyesno text NOT NULL DEFAULT 'N', frozensectionyesno text NOT NULL DEFAULT 'N', intra_code int NOT NULL DEFAULT 0,
     starttouniquet timestamp, endtourniquet timestamp, pos_code int NOT NULL DEFAULT 0, desc_proc text, oper_findings text,
     dres_code int NOT NULL DEFAULT 0, draintype_code int NOT NULL DEFAULT 0, drain_no numeric(12,2) NOT NULL DEFAULT 0, ot_code int NOT NULL DEFAULT 0,
-    suturedtoskinyesno text NOT NULL DEFAULT 'N', spongecheckyesno text NOT NULL DEFAULT 'N', onn_spongecount numeric(12,2) NOT NULL DEFAULT 0, onc_spongewhome text,
+    suturedtoskinyesno text NOT NULL DEFAULT 'N', spongecheckyesno text NOT NULL DEFAULT 'N', onn_spongecount int NOT NULL DEFAULT 0, onc_spongewhome text,
     recover_code int NOT NULL DEFAULT 0, rt_code text, speci_code int NOT NULL DEFAULT 0, prep_by text, cultureyesno text NOT NULL DEFAULT 'N',
     otheradv text, remarks text,
     fatpad text NOT NULL DEFAULT 'N', fatpaddn text, klebish text NOT NULL DEFAULT 'N', klebishdn text, patellar text NOT NULL DEFAULT 'N', patellardn text,
     lateralrel text NOT NULL DEFAULT 'N', lateralreldn text, gutters text NOT NULL DEFAULT 'N', guttersdn text, acl text NOT NULL DEFAULT 'N', acldn text,
     lateralmeni text NOT NULL DEFAULT 'N', lateralmenidn text, loose text NOT NULL DEFAULT 'N', loosedn text,
-    tourniquetdurn numeric(12,2) NOT NULL DEFAULT 0, admbed text NOT NULL DEFAULT 'N', postoper text, approachincision text, oprprocedure text,
+    tourniquetdurn int NOT NULL DEFAULT 0, admbed text NOT NULL DEFAULT 'N', postoper text, approachincision text, oprprocedure text,
     onc_entryfrom text, preoper text, tourniquet text NOT NULL DEFAULT 'N', coursesurg text, onc_postopinstructions text);
 
 -- The note's team: SU surgeons (SURGASST 2), AS assistants (3), SC scrub nurses, CI circulating

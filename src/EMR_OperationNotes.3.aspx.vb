@@ -395,10 +395,10 @@ Partial Public Class EMR_OperationNotes
         If e.CommandName = "DeleteRow" Then
 
             Dim dtimp As New DataTable
-            dtimp.Columns.Add("IM_NAME")         '0
-            dtimp.Columns.Add("IM_CODE")         '1
-            dtimp.Columns.Add("IM_SIZE")
-            dtimp.Columns.Add("IM_NO")
+            dtimp.Columns.Add("IMPLANT_DESC")         '0
+            dtimp.Columns.Add("IMPLANT_CODE")         '1
+            dtimp.Columns.Add("SIZES")
+            dtimp.Columns.Add("TOTALNO")
 
 
             Dim RptLblImplants As New Label

@@ -226,8 +226,6 @@ Partial Public Class EMR_OperationNotes
                 ' name are set or cleared together.
                 If IsDBNull(Dt.Rows(0)("PREP_BY")) = False Then hidPreparedByCode.Value = Dt.Rows(0)("PREP_BY") : TxtPreparedBy.Value = Dt.Rows(0)("Doc_Name") Else hidPreparedByCode.Value = "" : TxtPreparedBy.Value = ""
 
-                If Dt.Rows(0)("FROZENSECTIONYESNO") = "Y" Then ChkSponge.Checked = True
-
 
                 If Dt.Rows(0)("CULTUREYESNO") = "Y" Then OptCultureYes.Checked = True : OptCultureNo.Checked = False Else OptCultureNo.Checked = True : OptCultureYes.Checked = False
                 If IsDBNull(Dt.Rows(0)("REMARKS")) = False Then txtRemarks.Value = Dt.Rows(0)("REMARKS") Else txtRemarks.Value = ""

@@ -54,6 +54,7 @@ Public Class Site
         request.CookieContainer = cookies
         request.AllowAutoRedirect = False
         request.Timeout = 120000
+        request.ServicePoint.Expect100Continue = False
         Return request
     End Function
 
@@ -90,7 +91,7 @@ Public Class Site
 
     ' ---- Reading the page as a browser would ----
 
-    Private Shared ReadOnly TagPattern As New Regex("<(input|select|textarea)\b([^>]*)>(?:(.*?)</\1>)?", RegexOptions.Singleline Or RegexOptions.IgnoreCase)
+    Private Shared ReadOnly TagPattern As New Regex("<(input)\b([^>]*)>|<(select|textarea)\b([^>]*)>(.*?)</\3>", RegexOptions.Singleline Or RegexOptions.IgnoreCase Or RegexOptions.Compiled)
     Private Shared ReadOnly AttributePattern As New Regex("([\w:-]+)\s*=\s*(?:""([^""]*)""|'([^']*)')", RegexOptions.Singleline)
 
     Public Shared Function Attributes(ByVal tag As String) As Dictionary(Of String, String)
@@ -105,19 +106,19 @@ Public Class Site
     Public Shared Function FormFields(ByVal html As String) As Dictionary(Of String, String)
         Dim fields As New Dictionary(Of String, String)
         For Each m As Match In TagPattern.Matches(html)
-            Dim a = Attributes(m.Groups(2).Value)
+            Dim a = Attributes(m.Groups(2).Value & m.Groups(4).Value)
             If Not a.ContainsKey("name") OrElse a.ContainsKey("disabled") Then Continue For
-            Select Case m.Groups(1).Value.ToLower()
+            Select Case (m.Groups(1).Value & m.Groups(3).Value).ToLower()
                 Case "input"
                     Dim type As String = If(a.ContainsKey("type"), a("type").ToLower(), "text")
                     If type = "button" OrElse type = "submit" OrElse type = "image" Then Continue For
                     If (type = "checkbox" OrElse type = "radio") AndAlso Not a.ContainsKey("checked") Then Continue For
                     fields(a("name")) = If(a.ContainsKey("value"), a("value"), If(type = "checkbox", "on", ""))
                 Case "select"
-                    Dim selected = Regex.Match(m.Groups(3).Value, "<option[^>]*selected[^>]*value=""([^""]*)""|<option[^>]*value=""([^""]*)""[^>]*selected")
+                    Dim selected = Regex.Match(m.Groups(5).Value, "<option[^>]*selected[^>]*value=""([^""]*)""|<option[^>]*value=""([^""]*)""[^>]*selected")
                     fields(a("name")) = If(selected.Success, HttpUtility.HtmlDecode(selected.Groups(1).Value & selected.Groups(2).Value), "")
                 Case Else
-                    fields(a("name")) = HttpUtility.HtmlDecode(m.Groups(3).Value.TrimStart(ChrW(13), ChrW(10)))
+                    fields(a("name")) = HttpUtility.HtmlDecode(m.Groups(5).Value.TrimStart(ChrW(13), ChrW(10)))
             End Select
         Next
         Return fields

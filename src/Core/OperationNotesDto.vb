@@ -32,7 +32,7 @@ Namespace Cylaza.Mediware.CAS.Core
         Public Property OtTableCode As Integer
         Public Property SUTUREDTOSKINYESNO As String
         Public Property SPONGECHECKYESNO As String
-        Public Property SpongeCount As Decimal
+        Public Property SpongeCount As Integer
         Public Property SpongeWhome As String
         Public Property RECOVER_CODE As Integer
         Public Property RT_CODE As String
@@ -57,7 +57,7 @@ Namespace Cylaza.Mediware.CAS.Core
         Public Property LATERALMENIDN As String
         Public Property LOOSE As String
         Public Property LOOSEDN As String
-        Public Property TOURNIQUETDURN As Decimal
+        Public Property TOURNIQUETDURN As Integer
         Public Property ADMBED As String
         Public Property POSTOPER As String
         Public Property APPROACHINCISION As String
