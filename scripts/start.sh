@@ -12,7 +12,6 @@ chmod 755 "$run"
 
 dotnet build "$root/src/App.vbproj" -nologo -v q
 dotnet build "$root/stubs/Login/Login.vbproj" -nologo -v q
-mkdir -p "$root/web/Documents/Temp" "$root/web/App_Data"
 
 # PostgreSQL, owned by the postgres user, reached over TCP with trust on loopback.
 chown postgres "$run"
