@@ -15,7 +15,7 @@ Namespace DataAccessLayer.DatabaseLayer
             Return connection
         End Function
 
-        Public Shared Function CreateCommand(ByVal connection As NpgsqlConnection, ByVal sql As String, ByVal parameters() As Object) As NpgsqlCommand
+        Private Shared Function CreateCommand(ByVal connection As NpgsqlConnection, ByVal sql As String, ByVal parameters() As Object) As NpgsqlCommand
             Dim command As New NpgsqlCommand(sql, connection)
             For i As Integer = 0 To parameters.Length - 2 Step 2
                 command.Parameters.AddWithValue(CStr(parameters(i)), If(parameters(i + 1), DBNull.Value))
