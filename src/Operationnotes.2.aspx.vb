@@ -213,7 +213,8 @@ Partial Class EMR_OperationNotes
                             black = 1
                         Else
 
-                            If strstarttime = "" Or strstarttimenew < strstarttime Then
+                            Dim startNew As Date, startSoFar As Date
+                            If strstarttime = "" OrElse (_genFn.ConvertToDate(strstarttimenew, startNew, "dd/MM/yyyy hh:mm:ss tt") AndAlso _genFn.ConvertToDate(strstarttime, startSoFar, "dd/MM/yyyy hh:mm:ss tt") AndAlso startNew < startSoFar) Then
                                 strstarttime = strstarttimenew
                             End If
                         End If

@@ -71,6 +71,7 @@ Public Class SurgeryModeTests
         site.Open("pt_no=" & pt & "&DoCode=" & doctor(0) & "&OPIP=IP&TBLMEDI=Y&Surgery=Y")
         site.PostBack("", "RptTestStatusMainList$ctl02$checkSur", "on", "RptTestStatusMainList$ctl03$checkSur", "on", "btnRowClick", "")
         Assert.DoesNotContain("Cannot add operation notes", site.Body)
+        Assert.Equal("06/05/2026 09:00 AM", site.Field("TxtStartDate"))
         Assert.Equal({"Dr. Evening", "Dr. Later"}, site.Labels("rptSurgeon", "lblSurgeon").OrderBy(Function(n) n).ToArray())
     End Sub
 End Class
