@@ -302,7 +302,7 @@ Partial Class EMR_OperationNotes
                     If CType(rptImage.Items(lD).FindControl("hdnimagedata"), HtmlInputHidden).Value <> "" Then
                         objOPImageDto.imagePath = SaveImage(Request("Pt_No"), CType(rptImage.Items(lD).FindControl("hdnimagedata"), HtmlInputHidden).Value, CType(rptImage.Items(lD).FindControl("hdnFileName"), HtmlInputHidden).Value, "OPNOTEIMAGES")
                     Else
-                        Dim strImgData = GetImageDataAsBase64(CType(rptImage.Items(lD).FindControl("imgImagesData"), HtmlImage).Attributes("src"))
+                        Dim strImgData = SetImage(CType(rptImage.Items(lD).FindControl("imgImagesData"), HtmlImage).Attributes("src"))
                         objOPImageDto.imagePath = SaveImage(Request("Pt_No"), strImgData, CType(rptImage.Items(lD).FindControl("hdnFileName"), HtmlInputHidden).Value, "OPNOTEIMAGES")
                     End If
                     objOPImageDto.PatientFileSize = "0"
@@ -335,6 +335,7 @@ Partial Class EMR_OperationNotes
             objGenClass.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , " & "Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             RunScript("ShowError('Error','Failed to Save Operation Notes.');", False)
             Me.BtnSave.Disabled = False
+            Return False
         End Try
         Return True
     End Function

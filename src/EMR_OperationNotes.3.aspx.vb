@@ -143,6 +143,8 @@ Partial Public Class EMR_OperationNotes
             If dt.Rows.Count > 0 Then
 
                 Dim strImagePath = ""
+                ' Each request sizes its images in its own temporary files.
+                Dim tempImage As String = Server.MapPath("..") & "/Documents/Temp/OperSizeCheck" & Guid.NewGuid().ToString("N")
                 For Each Item As DataRow In dt.Rows
                     i = i + 1
                     strTemp = ""
@@ -175,8 +177,8 @@ Partial Public Class EMR_OperationNotes
                         genFun.AddToLogFile("Before Write Images", Nothing, "", "")
                     End If
 
-                    If (File.Exists(Server.MapPath("..") & "/Documents/Temp/OperSizeCheck.png")) Then
-                        File.Delete(Server.MapPath("..") & "/Documents/Temp/OperSizeCheck.png")
+                    If (File.Exists(tempImage & ".png")) Then
+                        File.Delete(tempImage & ".png")
                     End If
 
                     Dim base64 = ""
@@ -187,13 +189,13 @@ Partial Public Class EMR_OperationNotes
                     End Try
 
                     Dim bytes() As Byte = Convert.FromBase64String(base64.Split(","c)(1))
-                    Dim fls As New System.IO.FileStream(Server.MapPath("..") & "/Documents/Temp/OperSizeCheck.png", IO.FileMode.CreateNew)
+                    Dim fls As New System.IO.FileStream(tempImage & ".png", IO.FileMode.CreateNew)
                     fls.Write(bytes, 0, bytes.Length)
                     fls.Close()
                     fls.Dispose()
 
                     Dim di As New IO.DirectoryInfo(Server.MapPath("..") & "/Documents/Temp/")
-                    Dim aryFi As IO.FileInfo() = di.GetFiles("OperSizeCheck.png")
+                    Dim aryFi As IO.FileInfo() = di.GetFiles(Path.GetFileName(tempImage & ".png"))
 
                     For Each fi As IO.FileInfo In aryFi
                         Dim img As New Drawing.Bitmap(fi.FullName)
@@ -203,8 +205,8 @@ Partial Public Class EMR_OperationNotes
 
                         If Val(strOrgWidth) > 600 Then
 
-                            If File.Exists(Server.MapPath("..") & "/Documents/Temp/OperSizeCheckORG.png") Then
-                                File.Delete(Server.MapPath("..") & "/Documents/Temp/OperSizeCheckORG.png")
+                            If File.Exists(tempImage & "ORG.png") Then
+                                File.Delete(tempImage & "ORG.png")
 
                             End If
                             Dim thumbImage As Bitmap = New Bitmap(CType((img.Width * 0.5), Int32), CType((img.Height * 0.5), Int32), System.Drawing.Imaging.PixelFormat.Format24bppRgb)
@@ -215,9 +217,11 @@ Partial Public Class EMR_OperationNotes
 
                             g.DrawImage(img, 0, 0, thumbImage.Width, thumbImage.Height)
 
-                            thumbImage.Save(Server.MapPath("..") & "/Documents/Temp/OperSizeCheckORG.png")
+                            thumbImage.Save(tempImage & "ORG.png")
+                            g.Dispose()
+                            thumbImage.Dispose()
 
-                            strImagePath = Server.MapPath("..") & "/Documents/Temp/OperSizeCheckORG.png"
+                            strImagePath = tempImage & "ORG.png"
                             strImagePath = GetImageDataAsBase64(strImagePath)
 
                             blnResized = True
@@ -247,6 +251,8 @@ Partial Public Class EMR_OperationNotes
                     strFilename &= "<td><input type='button' id='btnadd' class='btnadd NewButton' value='Add' /></td>"
                     strFilename &= "</tr>"
                 Next
+                If File.Exists(tempImage & ".png") Then File.Delete(tempImage & ".png")
+                If File.Exists(tempImage & "ORG.png") Then File.Delete(tempImage & "ORG.png")
             End If
             strFilename &= "</tbody>"
             strFilename &= "</table>"

@@ -64,12 +64,12 @@ Partial Class EMR_OperationNotes
                     strTemplates.Append("<td style='text-align: left;'>")
                     strTemplates.Append("" & iCount & " </td>")
                     If OpprocedureType = "OPPROCEDURE" Then
-                        strTemplates.Append("<td style='word-wrap:break-word;' align='left'> " & lrow("OPERAT_NAME") & "")
-                        strTemplates.Append("<input type='hidden' id='hidTempName' name='hidTempName' value='" & lrow("OPERAT_NAME") & "'>")
+                        strTemplates.Append("<td style='word-wrap:break-word;' align='left'> " & HttpUtility.HtmlEncode(lrow("OPERAT_NAME")) & "")
+                        strTemplates.Append("<input type='hidden' id='hidTempName' name='hidTempName' value='" & HttpUtility.HtmlEncode(lrow("OPERAT_NAME")) & "'>")
                     Else
-                        strTemplates.Append("<td style='word-wrap:break-word;' align='left'> " & lrow("OPDESC") & "")
+                        strTemplates.Append("<td style='word-wrap:break-word;' align='left'> " & HttpUtility.HtmlEncode(lrow("OPDESC")) & "")
                     End If
-                    strTemplates.Append("<input type='hidden' id='hidTempDesc' name='hidTempDesc' value='" & lrow("OPDESC") & "'>")
+                    strTemplates.Append("<input type='hidden' id='hidTempDesc' name='hidTempDesc' value='" & HttpUtility.HtmlEncode(lrow("OPDESC")) & "'>")
                     strTemplates.Append("<input runat='server' type='hidden' value='" & lrow("Code") & "' id='hidTempslno' /></td>")
                     strTemplates.Append("<td nowrap style='text-align: center;' > <input type='checkbox' id='chkSelect' /></td>")
                     strTemplates.Append("</tr>")
@@ -81,7 +81,7 @@ Partial Class EMR_OperationNotes
                 strTemplates.Append("<div style='position: absolute;bottom:0px;margin-top: 10px; margin-right: 5px;width:100%;background-color: #f1f1f1;text-align: right;padding: 10px 0px 4px 0px;'>")
 
                 If tblTemplates.Rows.Count > 0 Then
-                    strTemplates.Append(" <input type='button' id='btnAddTemplate' value='Add' title='Add Data' data-type='" & OpprocedureType & "' class='NewButton' style='margin-right: 5px;width: 50px;' >")
+                    strTemplates.Append(" <input type='button' id='btnAddTemplate' value='Add' title='Add Data' data-type='" & HttpUtility.HtmlEncode(OpprocedureType) & "' class='NewButton' style='margin-right: 5px;width: 50px;' >")
                 End If
                 strTemplates.Append("<input type='button' id='btnClose' value='Close' title='Close' class='NewButton' runat='server' style='margin-right:5px;width: 50px;'>")
                 strTemplates.Append("</div></div>")
@@ -125,6 +125,7 @@ Partial Class EMR_OperationNotes
         Dim dtEndtime As String
         For i = 0 To RptTestStatusMainList.Items.Count - 1
             dd = 0
+            diff = 0
             chkbox = New HtmlInputCheckBox
             chkbox = CType(RptTestStatusMainList.Items(i).FindControl("checkSur"), HtmlInputCheckBox)
             If chkbox.Checked Then

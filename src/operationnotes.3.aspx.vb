@@ -439,7 +439,7 @@ Partial Class EMR_OperationNotes
         objBLL = New OperationNotesBLL
         Try
             blnResult = objBLL.DeleteOperationNotes(CLng(paramData("OtCode")))
-            strResult = CStr(True)
+            strResult = CStr(blnResult)
         Catch ex As Exception
             objGen.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
         End Try

@@ -16,8 +16,8 @@ Partial Public Class EMR_OperationNotes
     Inherits System.Web.UI.Page
 
     ''' <summary>
-    ''' Returns True whether the note loads, is missing or fails part way. Callers cannot use the
-    ''' result to tell these apart, and a failure leaves the form partly filled.
+    ''' Returns True when the note loads or is missing, and False when it fails part way, which
+    ''' leaves the form partly filled.
     ''' </summary>
     Private Function Load_OperationNotes() As Boolean
 
@@ -40,11 +40,10 @@ Partial Public Class EMR_OperationNotes
                 If IsDBNull(Dt.Rows(0)("ESTBLOODLOSS")) = False Then
                     ' A stored zero is shown as an empty box rather than "0".
                     If (Dt.Rows(0)("ESTBLOODLOSS") <> 0) Then
-                        ' Keeps only the first four characters of the number's text. For example,
-                        ' 250.5 gives "250." and the TrimEnd below gives "250", while 12345 gives
-                        ' "1234". A value shorter than four characters, such as 5, makes Substring
-                        ' throw, and the catch below then ends the whole load.
-                        TxtBloodLose.Value = Dt.Rows(0)("ESTBLOODLOSS").ToString.Substring(0, 4)
+                        ' Keeps at most the first four characters of the number's text, the box's
+                        ' MaxLength. For example, 250.5 gives "250." and the TrimEnd below gives
+                        ' "250", 12345 gives "1234", and a shorter text such as 5 stays "5".
+                        TxtBloodLose.Value = Left(Dt.Rows(0)("ESTBLOODLOSS").ToString, 4)
                         TxtBloodLose.Value = TxtBloodLose.Value.TrimEnd(".")
                     Else
                         TxtBloodLose.Value = ""
@@ -54,7 +53,7 @@ Partial Public Class EMR_OperationNotes
                 End If
                 If IsDBNull(Dt.Rows(0)("BLOODTRUNITS")) = False Then
                     If (Dt.Rows(0)("BLOODTRUNITS") <> 0) Then
-                        TxtTransfused.Value = Dt.Rows(0)("BLOODTRUNITS").ToString.Substring(0, 4)
+                        TxtTransfused.Value = Left(Dt.Rows(0)("BLOODTRUNITS").ToString, 4)
                         TxtTransfused.Value = TxtTransfused.Value.TrimEnd(".")
                     Else
                         TxtTransfused.Value = ""
@@ -152,7 +151,7 @@ Partial Public Class EMR_OperationNotes
 
                 If IsDBNull(Dt.Rows(0)("DRAIN_NO")) = False Then
                     If (Dt.Rows(0)("DRAIN_NO") <> 0) Then
-                        TxtNoDrain.Value = Dt.Rows(0)("DRAIN_NO").ToString.Substring(0, 4)
+                        TxtNoDrain.Value = Left(Dt.Rows(0)("DRAIN_NO").ToString, 4)
                         TxtNoDrain.Value = TxtNoDrain.Value.TrimEnd(".")
                     Else
                         TxtNoDrain.Value = ""
@@ -502,6 +501,7 @@ Partial Public Class EMR_OperationNotes
             ' The exception is logged with the method name and request URL and is not rethrown.
             ' Fields set before the failure keep their values.
             objGenFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod.Name & " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
+            Return False
         End Try
         Return True
     End Function

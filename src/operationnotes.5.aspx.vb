@@ -37,9 +37,15 @@ Partial Class EMR_OperationNotes
         Return imageBinary
     End Function
 
+    ''' <summary>Reads an image under the hospital's web image path; any other address is refused.</summary>
     Public Shared Function GetImageFromUrlWeb(ByVal Url As String) As Byte()
+        Dim imageRoot As New Uri(New SettingsBLL().GetHospitalSettings().WebImagePath.TrimEnd("/"c) & "/")
+        Dim address As Uri = Nothing
+        If Not Uri.TryCreate(Url, UriKind.Absolute, address) OrElse Not imageRoot.IsBaseOf(address) OrElse Uri.UnescapeDataString(address.AbsolutePath).Split("/"c).Contains("..") Then
+            Throw New ArgumentException("The address is not under the web image path: " & Url)
+        End If
         Using WC As New WebClient
-            Return WC.DownloadData(Url)
+            Return WC.DownloadData(address)
         End Using
     End Function
 

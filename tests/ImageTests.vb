@@ -71,6 +71,14 @@ Public Class ImageTests
         Assert.Equal("120", rows(1).Groups(3).Value)
         Assert.Contains("Knee diagram", site.Body)
         Assert.DoesNotContain("Other department", site.Body)
+        ' Users listing the images at the same time each get the whole list.
+        Dim counts = Enumerable.Range(0, 6).AsParallel().WithDegreeOfParallelism(6).Select(
+            Function(n)
+                Dim other As Site = OpenPage()
+                other.PostBack("btnImage")
+                Return Regex.Matches(other.Body, "<tr\s+data-filename=").Count
+            End Function).ToArray()
+        Assert.Equal({2, 2, 2, 2, 2, 2}, counts)
     End Sub
 
     <Fact>

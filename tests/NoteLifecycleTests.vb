@@ -153,7 +153,7 @@ Public Class NoteLifecycleTests
     Public Sub TemplatesListThoseOfTheDoctorsDepartments()
         Dim second = NewDoctor()
         Exec("INSERT INTO operation_templates (op_type, dp_code, operat_name, opdesc) VALUES ('OPPROCEDURE', @a, 'Hernia repair', 'Mesh repair'), " &
-             "('OPPROCEDURE', @b, 'Lap chole', 'Four ports'), ('OPPROCEDURE', 'ELSEWHERE', 'Not ours', 'x'), ('OPFINDINGS', @a, '', 'Clear field')",
+             "('OPPROCEDURE', @b, 'Lap chole', 'Four ports, surgeon''s choice'), ('OPPROCEDURE', 'ELSEWHERE', 'Not ours', 'x'), ('OPFINDINGS', @a, '', 'Clear field')",
              "a", doctor(1), "b", second(1))
         Dim site As Site = OpenPage()
         Dim answer As String = site.CallMethod("load_Templates", "{""paramData"":{""DoCode"":""" & doctor(0) & "," & second(0) & """,""type"":""OPPROCEDURE""}}")
@@ -161,8 +161,12 @@ Public Class NoteLifecycleTests
         Assert.Contains("Lap chole", answer)
         Assert.DoesNotContain("Not ours", answer)
         Assert.DoesNotContain("Clear field", answer)
+        Assert.Contains("Four ports, surgeon's choice", Regex.Matches(Regex.Unescape(answer), "<input type='hidden' id='hidTempDesc'[^>]*>").Cast(Of Match)().Select(Function(m) Site.Attributes(m.Value)("value")))
         answer = site.CallMethod("load_Templates", "{""paramData"":{""DoCode"":""" & doctor(0) & """,""type"":""OPFINDINGS""}}")
         Assert.Contains("Clear field", answer)
         Assert.DoesNotContain("Mesh repair", answer)
+        ' The trigger beside the post-operative instructions asks for the text area's own type.
+        Dim box = Site.Attributes(Regex.Match(site.Body, "<textarea[^>]*txtpostopInstructions[^>]*>").Value)
+        Assert.Equal(box("data-templtype"), Site.Attributes(Regex.Match(site.Body, "<div id=""DivpostopInstructions""[^>]*>").Value)("data-type"))
     End Sub
 End Class

@@ -40,6 +40,7 @@ Public Class SurgeryModeTests
         Assert.Contains("$('#divNoData').hide();", site.Body)
         Assert.Equal({sr.ToString()}, site.RowValues("RptTestStatusMainList", "hidSurno"))
         Assert.Contains("Laparotomy", site.Body)
+        Assert.Equal({"DisplayDetails(this);"}, Regex.Matches(site.Body, "onclick=""(\w*details\(this\);)""", RegexOptions.IgnoreCase).Cast(Of Match)().Select(Function(m) m.Groups(1).Value).Distinct())
 
         site.PostBack("", "RptTestStatusMainList$ctl01$checkSur", "on", "btnRowClick", "")
         Assert.Equal("04/05/2026", site.Field("TxtSurgeryDate"))

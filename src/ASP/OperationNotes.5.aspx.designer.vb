@@ -431,7 +431,7 @@ Namespace ASP
             DirectCast(cell, IAttributeAccessor).SetAttribute("style", "width: 70%;")
             Dim textArea As HtmlTextArea
             Dim parser As IParserAccessor = cell
-            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        <div id=""DivpostopInstructions"" style=""float: left;""  class=""DisSumTmp Format2Template"" data-type=""PREOPINSTRUCT"">T</div>" & vbCrLf & "                                        "))
+            parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        <div id=""DivpostopInstructions"" style=""float: left;""  class=""DisSumTmp Format2Template"" data-type=""POSTOPINSTRUCT"">T</div>" & vbCrLf & "                                        "))
             textArea = __BuildControltxtpostopInstructions()
             parser.AddParsedSubObject(textArea)
             parser.AddParsedSubObject(New LiteralControl("</textarea>" & vbCrLf & "                                    "))

@@ -191,7 +191,7 @@ Partial Class emr_operationnotes_aspx
     Private Function __BuildControl__control19() As System.Web.UI.HtmlControls.HtmlTableCell
         Dim __ctrl As New System.Web.UI.HtmlControls.HtmlTableCell("td")
         CType(__ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("style", "width: 10%; white-space: initial; text-align: left;")
-        CType(__ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("onclick", "displaydetails(this);")
+        CType(__ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("onclick", "DisplayDetails(this);")
         Dim __ctrl1 As System.Web.UI.DataBoundLiteralControl = Me.__BuildControl__control20
         Dim __parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
         __parser.AddParsedSubObject(__ctrl1)
@@ -251,7 +251,7 @@ Partial Class emr_operationnotes_aspx
     Private Function __BuildControl__control22() As System.Web.UI.HtmlControls.HtmlTableCell
         Dim __ctrl As New System.Web.UI.HtmlControls.HtmlTableCell("td")
         CType(__ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("style", "width: 10%; white-space: initial; text-align: left")
-        CType(__ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("onclick", "displaydetails(this);")
+        CType(__ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("onclick", "DisplayDetails(this);")
         Dim __ctrl1 As System.Web.UI.DataBoundLiteralControl = Me.__BuildControl__control23
         Dim __parser As System.Web.UI.IParserAccessor = CType(__ctrl, System.Web.UI.IParserAccessor)
         __parser.AddParsedSubObject(__ctrl1)
