@@ -2,7 +2,6 @@
 Imports System.Data
 Imports System.Web.Services
 Imports System.Web.Script.Serialization
-Imports DefaultValue
 Imports DataAccessLayer.DatabaseLayer
 Imports System.Web.UI.WebControls
 Imports System.Web.UI.HtmlControls

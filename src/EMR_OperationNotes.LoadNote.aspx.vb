@@ -10,7 +10,6 @@ Imports System.Web.UI
 Imports System.Web.UI.HtmlControls
 
 Imports Cylaza.Mediware.CAS.Domain
-Imports CylazaFx40.Mediware.CAS.Domain
 
 Partial Public Class EMR_OperationNotes
     Inherits System.Web.UI.Page
