@@ -110,8 +110,6 @@ Partial Class EMR_OperationNotes
         Catch ex As Exception
             _genFn.AddToLogFile("Method : " + System.Reflection.MethodBase.GetCurrentMethod().Name + " , Exception: " & ex.Message & " Exception Path : " & HttpContext.Current.Request.RawUrl, ex, "", "")
             Return ""
-        Finally
-
         End Try
         Return ""
     End Function
@@ -137,21 +135,21 @@ Partial Class EMR_OperationNotes
             dtImage.Columns.Add("FileName")
             For item = 0 To rptImage.Items.Count - 1
 
-                If hdnImageSlno.Value = CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value Then
+                If hdnImageSlno.Value = CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden).Value Then
                     _genFn.RunScript(Me, "ShowError('Warning','Image already added');", True)
                     RunScript("$('.ImgDraw').removeAttr('data-init');", True)
                     Exit Sub
                 End If
 
-                If CType(CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden), HtmlInputHidden).Value.Trim() <> "" Then
-                    dtImage.Rows.Add(CType(CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden), HtmlInputHidden).Value, _
-                                     CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value, _
-                                     CType(CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden), HtmlInputHidden).Value)
+                If CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden).Value.Trim() <> "" Then
+                    dtImage.Rows.Add(CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden).Value, _
+                                     CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden).Value, _
+                                     CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden).Value)
 
                 Else
-                    dtImage.Rows.Add(CType(CType(rptImage.Items(item).FindControl("imgImagesData"), HtmlImage), HtmlImage).Attributes.Item("src"), _
-                                     CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value, _
-                                     CType(CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden), HtmlInputHidden).Value)
+                    dtImage.Rows.Add(CType(rptImage.Items(item).FindControl("imgImagesData"), HtmlImage).Attributes.Item("src"), _
+                                     CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden).Value, _
+                                     CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden).Value)
                 End If
 
             Next
@@ -182,16 +180,16 @@ Partial Class EMR_OperationNotes
                 dtImage.Columns.Add("Slno")
                 dtImage.Columns.Add("FileName")
                 For item = 0 To rptImage.Items.Count - 1
-                    If e.CommandArgument.ToString().Trim() <> CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value Then
-                        If CType(CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden), HtmlInputHidden).Value.Trim() <> "" Then
-                            dtImage.Rows.Add(CType(CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden), HtmlInputHidden).Value, _
-                                             CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value, _
-                                             CType(CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden), HtmlInputHidden).Value)
+                    If e.CommandArgument.ToString().Trim() <> CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden).Value Then
+                        If CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden).Value.Trim() <> "" Then
+                            dtImage.Rows.Add(CType(rptImage.Items(item).FindControl("hdnimagedata"), HtmlInputHidden).Value, _
+                                             CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden).Value, _
+                                             CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden).Value)
 
                         Else
-                            dtImage.Rows.Add(CType(CType(rptImage.Items(item).FindControl("imgImagesData"), HtmlImage), HtmlImage).Attributes.Item("src"), _
-                                             CType(CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden), HtmlInputHidden).Value, _
-                                             CType(CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden), HtmlInputHidden).Value)
+                            dtImage.Rows.Add(CType(rptImage.Items(item).FindControl("imgImagesData"), HtmlImage).Attributes.Item("src"), _
+                                             CType(rptImage.Items(item).FindControl("hdnImageSlno"), HtmlInputHidden).Value, _
+                                             CType(rptImage.Items(item).FindControl("hdnFileName"), HtmlInputHidden).Value)
                         End If
 
                     End If

@@ -431,7 +431,6 @@ Partial Class EMR_OperationNotes
 
     <WebMethod()>
     Public Shared Function DeleteOpNotes(ByVal paramData As Dictionary(Of String, String)) As String
-        Dim dt As New DataTable
         Dim objBLL As OperationNotesBLL
         Dim blnResult As Boolean
         Dim strResult As String = Nothing

@@ -478,7 +478,6 @@ Partial Public Class EMR_OperationNotes
                         ' Otherwise FindControl returns Nothing, the assignment throws, and the
                         ' catch ends the load.
                         For index As Integer = 0 To RptTestStatusMainList.Items.Count - 1
-                            chkCheckbox = New HtmlInputCheckBox()
                             chkCheckbox = CType(.Items(index).FindControl("checkSur"), HtmlInputCheckBox)
                             chkCheckbox.Checked = True
                         Next

@@ -13,19 +13,13 @@ Partial Public Class EMR_OperationNotes
         Call Load_OperationNotes()
     End Sub
     Private Sub LoadPreviousOPNotesDate()
-        Dim visit As New IPConsultBLL
-        Dim ipDal As New InPatientBLL
         Dim dt As DataTable
         Dim genFun As New GenFunction
-        dt = New DataTable
 
         Dim opNotes As New OperationNotesBLL
-        Dim scheduleData, strdocip, strHeader, scheduleInfo, allergies As String
+        Dim strHeader, scheduleInfo As String
         scheduleInfo = ""
-        strdocip = ""
-        scheduleData = ""
         strHeader = ""
-        allergies = ""
         Try
 
             hdnChanged.Value = "0"

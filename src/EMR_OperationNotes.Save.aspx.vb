@@ -271,7 +271,7 @@ Partial Class EMR_OperationNotes
             Dim HdrRpt As Repeater = Me.RptTestStatusMainList
             For lD As Integer = 0 To Me.RptTestStatusMainList.Items.Count - 1
                 Dim objOpProcDto As New OPProceduresDto
-                Dim checkSur As New System.Web.UI.HtmlControls.HtmlInputCheckBox
+                Dim checkSur As System.Web.UI.HtmlControls.HtmlInputCheckBox
                 checkSur = CType(HdrRpt.Items(lD).FindControl("checkSur"), System.Web.UI.HtmlControls.HtmlInputCheckBox)
                 If checkSur.Checked = True Then
                     objOpProcDto.opn_SLNO = lD

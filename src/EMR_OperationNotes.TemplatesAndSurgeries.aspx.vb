@@ -107,13 +107,10 @@ Partial Class EMR_OperationNotes
     End Sub
     Protected Sub btnRowClick_Click(sender As Object, e As System.EventArgs) Handles btnRowClick.Click
         Dim _genFn As New GenFunction
-        Dim surgno As String = hdnsurgno.Value.ToString
         Dim diffdate As Date
         Dim dd As Integer
         Dim diff As Double
         Dim surDate As Date
-        Dim rpts As New Repeater
-        rpts = RptTestStatusMainList
 
         TxtStartDate.Value = ""
         TxtEndDate.Value = ""
@@ -121,12 +118,11 @@ Partial Class EMR_OperationNotes
         hdnMaxdte.Value = ""
         hdncheck.Value = ""
 
-        Dim chkbox As New HtmlInputCheckBox
+        Dim chkbox As HtmlInputCheckBox
         Dim dtEndtime As String
         For i = 0 To RptTestStatusMainList.Items.Count - 1
             dd = 0
             diff = 0
-            chkbox = New HtmlInputCheckBox
             chkbox = CType(RptTestStatusMainList.Items(i).FindControl("checkSur"), HtmlInputCheckBox)
             If chkbox.Checked Then
                 dtEndtime = CType(RptTestStatusMainList.Items(i).FindControl("hdnEndtime"), HtmlInputHidden).Value.ToString
@@ -179,7 +175,6 @@ Partial Class EMR_OperationNotes
                 End If
             End If
         Next
-        rpts = Nothing
         FillRepeater()
     End Sub
     Private Sub FillRepeater()
@@ -197,10 +192,8 @@ Partial Class EMR_OperationNotes
             Dim strendtime As String = ""
             Dim black As Integer = 0
             Dim dblCount As Integer = 0
-            Dim rpts As Repeater
-            rpts = RptTestStatusMainList
             For i = 0 To RptTestStatusMainList.Items.Count - 1
-                Dim chkbox As New HtmlInputCheckBox
+                Dim chkbox As HtmlInputCheckBox
                 chkbox = CType(RptTestStatusMainList.Items(i).FindControl("checkSur"), HtmlInputCheckBox)
                 If chkbox.Checked Then
                     Dim id As String
@@ -248,7 +241,6 @@ Partial Class EMR_OperationNotes
                     End If
                 End If
             Next
-            rpts = Nothing
             strendtime = hdnMaxdte.Value
             If black = 1 Then
                 strstarttime = ""
@@ -266,8 +258,6 @@ Partial Class EMR_OperationNotes
                 'Surgeons
                 Dim CheifSurgeon = tblSurgerydetails.Select("EmpType='SR' and SurgenType='CHEIFSURG'")
                 If CheifSurgeon.Count > 0 Then
-                    tblSurgeons = New DataTable
-                    surgeryinfo = New DataTable
                     tblSurgeons = CheifSurgeon.CopyToDataTable
                     surgeryinfo = New DataView(tblSurgeons).ToTable(True, "DO_CODE", "DOC_NAME")
                     rptSurgeon.DataSource = surgeryinfo
@@ -279,8 +269,6 @@ Partial Class EMR_OperationNotes
                 'Assistants
                 Dim Assistants = tblSurgerydetails.Select("EmpType='SR' and (SurgenType like '%ASTSURG%' or SurgenType like '%NONE%')")
                 If Assistants.Count > 0 Then
-                    tblSurgeons = New DataTable
-                    surgeryinfo = New DataTable
                     tblSurgeons = Assistants.CopyToDataTable
                     surgeryinfo = New DataView(tblSurgeons).ToTable(True, "DO_CODE", "DOC_NAME")
                     RptAssistants.DataSource = surgeryinfo
@@ -292,8 +280,6 @@ Partial Class EMR_OperationNotes
                 'Anaesthesiologist
                 Dim Anaesthesiologist = tblSurgerydetails.Select("EmpType='AN' and (SurgenType like '%ANAS%' or SurgenType like '%NONE%')")
                 If Anaesthesiologist.Count > 0 Then
-                    tblSurgeons = New DataTable
-                    surgeryinfo = New DataTable
                     tblSurgeons = Anaesthesiologist.CopyToDataTable
                     surgeryinfo = New DataView(tblSurgeons).ToTable(True, "DO_CODE", "DOC_NAME")
                     RptAnaesthasiologist.DataSource = surgeryinfo
@@ -305,8 +291,6 @@ Partial Class EMR_OperationNotes
                 'Scrubnurse
                 Dim Scrub = tblSurgerydetails.Select("EmpType='SN'")
                 If Scrub.Count > 0 Then
-                    tblSurgeons = New DataTable
-                    surgeryinfo = New DataTable
                     tblSurgeons = Scrub.CopyToDataTable
                     surgeryinfo = New DataView(tblSurgeons).ToTable(True, "DO_CODE", "DOC_NAME")
                     RptScrub.DataSource = surgeryinfo
@@ -318,8 +302,6 @@ Partial Class EMR_OperationNotes
                 'Circlenurse
                 Dim Circle = tblSurgerydetails.Select("EmpType='CN'")
                 If Circle.Count > 0 Then
-                    tblSurgeons = New DataTable
-                    surgeryinfo = New DataTable
                     tblSurgeons = Circle.CopyToDataTable
                     surgeryinfo = New DataView(tblSurgeons).ToTable(True, "DO_CODE", "DOC_NAME")
                     RptCirc.DataSource = surgeryinfo
@@ -331,7 +313,6 @@ Partial Class EMR_OperationNotes
 
                 If tblSurgeryList.Rows.Count > 0 Then
 
-                    surgeryinfo = New DataTable
                     surgeryinfo = New DataView(tblSurgeryList).ToTable(True, "DO_CODE", "DOC_NAME")
                     RptAnaesthasia.DataSource = surgeryinfo
                     RptAnaesthasia.DataBind()

@@ -15,7 +15,6 @@ Partial Public Class emr_operationnotes_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlformOpNotes() As HtmlForm
-        Dim result As HtmlForm
         Dim form As HtmlForm = New HtmlForm()
         formOpNotes = form
         form.ID = "formOpNotes"
@@ -152,8 +151,7 @@ Partial Public Class emr_operationnotes_aspx
         ctlDivOperTemplates = Me.__BuildControldivOperTemplates()
         parser.AddParsedSubObject(ctlDivOperTemplates)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "        <div id=""divconfirmation""  style=""display: none;"">" & vbCrLf & "        Changes you made may not be saved.<br />Do you wat to continue ?" & vbCrLf & "        </div>" & vbCrLf & "       " & vbCrLf & "    "))
-        result = form
-        Return result
+        Return form
     End Function
 
     <DebuggerNonUserCode()>

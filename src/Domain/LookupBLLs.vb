@@ -72,12 +72,4 @@ Namespace Cylaza.Mediware.CAS.Domain
 
     End Class
 
-    ''' <summary>Created by LoadPreviousOPNotesDate; the page calls none of its members.</summary>
-    Public Class IPConsultBLL
-    End Class
-
-    ''' <summary>Created by LoadPreviousOPNotesDate; the page calls none of its members.</summary>
-    Public Class InPatientBLL
-    End Class
-
 End Namespace
