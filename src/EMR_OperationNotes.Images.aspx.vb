@@ -70,7 +70,7 @@ Partial Class EMR_OperationNotes
 
             DtFilePath = ObjpatFileBll.GetScannedFilePath(PatientId)
 
-            Dim ftpImagePath, UnquieFileNameOp, filePath, ftpUserName, ftpPassword As String
+            Dim ftpImagePath, UniqueFileName, filePath, ftpUserName, ftpPassword As String
 
             If DtFilePath.Rows.Count > 0 Then
                 ftpImagePath = IIf(IsDBNull(DtFilePath.Rows(0).Item("SFC_FTPPATH")), "", DtFilePath.Rows(0).Item("SFC_FTPPATH"))
@@ -87,11 +87,11 @@ Partial Class EMR_OperationNotes
                 ftpPassword = hospital_settings.FtpPassword
             End If
 
-            UnquieFileNameOp = UniqueId & "_" & Date.Now.ToString("yyyyMMddhhmmss") & Rnd(4000) & ".png"
+            UniqueFileName = UniqueId & "_" & Date.Now.ToString("yyyyMMddhhmmss") & Rnd(4000) & ".png"
 
             filePath = ""
             If FileName = "" Then
-                filePath = "/" & PatientId & "/OperationImages/" & UnquieFileNameOp
+                filePath = "/" & PatientId & "/OperationImages/" & UniqueFileName
             Else
                 filePath = "/" & PatientId & "/OperationImages/" & FileName
             End If
@@ -99,7 +99,7 @@ Partial Class EMR_OperationNotes
             If _genFn.FtpCreateFolder(ftpImagePath, ftpUserName, ftpPassword, "/" & PatientId & "/OperationImages") Then
                 If _genFn.FtpUploadFile(ImageFileBinary, ftpImagePath & filePath, ftpUserName, ftpPassword) Then
                     If FileName = "" Then
-                        Return UnquieFileNameOp
+                        Return UniqueFileName
                     Else
                         Return FileName
                     End If

@@ -17,9 +17,9 @@ Partial Public Class EMR_OperationNotes
         Dim genFun As New GenFunction
 
         Dim opNotes As New OperationNotesBLL
-        Dim strHeader, scheduleInfo As String
+        Dim strNotesTable, scheduleInfo As String
         scheduleInfo = ""
-        strHeader = ""
+        strNotesTable = ""
         Try
 
             hdnChanged.Value = "0"
@@ -40,22 +40,22 @@ Partial Public Class EMR_OperationNotes
             End If
 
 
-            strHeader = "<div id='DivCloseVisitdet' style='cursor:pointer;position: absolute; right: 6px;border: 1px solid #8e8888; padding: 1px;width: 20px;"
-            strHeader &= "margin:1px;height: 20px;'><img src='../img/boxclose.png' alt='' ></div>"
-            strHeader &= "<table style='width:100%; border:none;' cellspacing='0' cellpadding='5'>"
-            strHeader &= "<thead><tr style='background: rgb(88, 88, 88);color: White;' class='DatelistHead'>"
-            strHeader &= "<td style='border-bottom: 1px solid white;width:40%;'>Date</td>"
-            strHeader &= "<td style='border-bottom: 1px solid white;'>Doctor Name</td>"
+            strNotesTable = "<div id='DivCloseVisitdet' style='cursor:pointer;position: absolute; right: 6px;border: 1px solid #8e8888; padding: 1px;width: 20px;"
+            strNotesTable &= "margin:1px;height: 20px;'><img src='../img/boxclose.png' alt='' ></div>"
+            strNotesTable &= "<table style='width:100%; border:none;' cellspacing='0' cellpadding='5'>"
+            strNotesTable &= "<thead><tr style='background: rgb(88, 88, 88);color: White;' class='DatelistHead'>"
+            strNotesTable &= "<td style='border-bottom: 1px solid white;width:40%;'>Date</td>"
+            strNotesTable &= "<td style='border-bottom: 1px solid white;'>Doctor Name</td>"
 
-            strHeader &= "</tr></thead><tbody>"
+            strNotesTable &= "</tr></thead><tbody>"
             For j As Integer = 0 To dt.Rows.Count - 1
 
                 If j = 0 Then
 
-                    strHeader &= "<tr class='ClsSelectedDate' data-OTCode='" & System.Web.HttpUtility.HtmlEncode(IIf(IsDBNull(dt.Rows(j)("OTNOTE_CODE")), "", dt.Rows(j)("OTNOTE_CODE"))) & "' >"
+                    strNotesTable &= "<tr class='ClsSelectedDate' data-OTCode='" & System.Web.HttpUtility.HtmlEncode(IIf(IsDBNull(dt.Rows(j)("OTNOTE_CODE")), "", dt.Rows(j)("OTNOTE_CODE"))) & "' >"
 
                 Else
-                    strHeader &= "<tr data-OTCode='" & System.Web.HttpUtility.HtmlEncode(IIf(IsDBNull(dt.Rows(j)("OTNOTE_CODE")), "", dt.Rows(j)("OTNOTE_CODE"))) & "'>"
+                    strNotesTable &= "<tr data-OTCode='" & System.Web.HttpUtility.HtmlEncode(IIf(IsDBNull(dt.Rows(j)("OTNOTE_CODE")), "", dt.Rows(j)("OTNOTE_CODE"))) & "'>"
                 End If
                 If Not IsDBNull(dt.Rows(j)("OTSTARTTIME")) Then
                     scheduleInfo = genFun.GetDateString(dt.Rows(j)("OTSTARTTIME"), "dd MMM yyyy hh:mm tt")
@@ -63,17 +63,17 @@ Partial Public Class EMR_OperationNotes
                     scheduleInfo = genFun.GetDateString(dt.Rows(j)("OT_DATE"), "dd MMM yyyy")
                 End If
 
-                strHeader &= "<td>" & scheduleInfo & "</td>"
-                strHeader &= "<td>" & System.Web.HttpUtility.HtmlEncode(dt.Rows(j)("Doc_Name")) & "</td>"
+                strNotesTable &= "<td>" & scheduleInfo & "</td>"
+                strNotesTable &= "<td>" & System.Web.HttpUtility.HtmlEncode(dt.Rows(j)("Doc_Name")) & "</td>"
 
-                strHeader &= "</tr>"
+                strNotesTable &= "</tr>"
 
             Next
-            strHeader &= "</tbody></table>"
+            strNotesTable &= "</tbody></table>"
 
-            divViewVisitDates.InnerHtml = strHeader
+            divViewVisitDates.InnerHtml = strNotesTable
 
-            RunScript(" $('#divViewVisitDates').html(""" & System.Web.HttpUtility.JavaScriptStringEncode(strHeader) & """);", True)
+            RunScript(" $('#divViewVisitDates').html(""" & System.Web.HttpUtility.JavaScriptStringEncode(strNotesTable) & """);", True)
 
         Catch ex As Exception
             genFun.AddToLogFile("Method : " & System.Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")
@@ -88,27 +88,27 @@ Partial Public Class EMR_OperationNotes
         Try
 
             Dim dt As DataTable
-            Dim strFilename, strDescription As String
+            Dim strFilesTable, strDeptCode As String
             Dim i As Integer
             Dim imgPath As String
 
 
-            Dim strTemp As String
+            Dim strRowClass As String
             dt = New DataTable
 
-            strFilename = ""
-            strTemp = ""
+            strFilesTable = ""
+            strRowClass = ""
             i = 0
-            strDescription = ""
+            strDeptCode = ""
             Dim dtSavedImages As New DataTable
 
             Dim opNotes = New OperationNotesBLL()
             Dim hosSetting As New HospitalSettingsDto
             Dim objSett As New SettingsBLL
             hosSetting = objSett.GetHospitalSettings()
-            dt = opNotes.GeOpNotesDPCode(Request("DoCode"))
+            dt = opNotes.GetOpNotesDPCode(Request("DoCode"))
             If dt.Rows.Count > 0 Then
-                strDescription = dt.Rows(0)("Dp_code") & ""
+                strDeptCode = dt.Rows(0)("Dp_code") & ""
             End If
             If Request("HideImages") = "Y" Then
                 Exit Sub
@@ -118,21 +118,21 @@ Partial Public Class EMR_OperationNotes
                 genFun.AddToLogFile("Start Images", Nothing, "", "")
             End If
 
-            dt = opNotes.GetImages(strDescription, Request("PT_NO"))
+            dt = opNotes.GetImages(strDeptCode, Request("PT_NO"))
             If Request("LogImages") = "Y" Then
                 genFun.AddToLogFile("After GetImages", Nothing, "", "")
             End If
 
-            strFilename = "<table border='0' cellspacing='0' cellpadding='0' style='width: 100%;' class='CommonTable dataTable' id='tblFileList'>"
-            strFilename = strFilename & "<thead>"
-            strFilename = strFilename & "<tr>"
-            strFilename = strFilename & "<th>Sl#</th><th>Description</th><th>File Name</th><th></th>"
-            strFilename = strFilename & "</tr>"
-            strFilename = strFilename & "</thead>"
-            strFilename = strFilename & "<tbody>"
-            Dim strOrgHeigth, strOrgWidth As String
+            strFilesTable = "<table border='0' cellspacing='0' cellpadding='0' style='width: 100%;' class='CommonTable dataTable' id='tblFileList'>"
+            strFilesTable = strFilesTable & "<thead>"
+            strFilesTable = strFilesTable & "<tr>"
+            strFilesTable = strFilesTable & "<th>Sl#</th><th>Description</th><th>File Name</th><th></th>"
+            strFilesTable = strFilesTable & "</tr>"
+            strFilesTable = strFilesTable & "</thead>"
+            strFilesTable = strFilesTable & "<tbody>"
+            Dim strOrgHeight, strOrgWidth As String
             strOrgWidth = ""
-            strOrgHeigth = ""
+            strOrgHeight = ""
 
             If dt.Rows.Count > 0 Then
 
@@ -141,8 +141,8 @@ Partial Public Class EMR_OperationNotes
                 Dim tempImage As String = Server.MapPath("..") & "/Documents/Temp/OperSizeCheck" & Guid.NewGuid().ToString("N")
                 For Each Item As DataRow In dt.Rows
                     i = i + 1
-                    strTemp = ""
-                    strOrgHeigth = ""
+                    strRowClass = ""
+                    strOrgHeight = ""
                     strOrgWidth = ""
                     Dim blnResized As Boolean = False
                     If Val(hidOPNoteCode.Value) > 0 Then
@@ -150,7 +150,7 @@ Partial Public Class EMR_OperationNotes
                         If dtSavedImages.Rows.Count > 0 Then
                             strImagePath = hosSetting.WebImagePath & "/" & Request("Pt_no") & "/" & dtSavedImages.Rows(0)("Phy_DESC") & "/" & dtSavedImages.Rows(0)("FILENAME")
                             Me.hdnImageSlno.Value = Item("OIN_SLNO")
-                            strTemp = " Class='ClsSelectedImg' "
+                            strRowClass = " Class='ClsSelectedImg' "
                         Else
                             If Item("patFile") = "Y" Then
                                 strImagePath = hosSetting.WebImagePath & "/" & Request("Pt_no") & "/" & Item("Phy_DESC") & "/" & Item("OIC_FILENAME")
@@ -195,7 +195,7 @@ Partial Public Class EMR_OperationNotes
                         Dim img As New Drawing.Bitmap(fi.FullName)
                         strOrgWidth = img.Width.ToString()
 
-                        strOrgHeigth = img.Height.ToString()
+                        strOrgHeight = img.Height.ToString()
 
                         If Val(strOrgWidth) > 600 Then
 
@@ -230,27 +230,27 @@ Partial Public Class EMR_OperationNotes
                         genFun.AddToLogFile("After Write Images", Nothing, "", "")
                     End If
 
-                    strFilename &= "<tr " & strTemp & " data-filename='" & System.Web.HttpUtility.HtmlEncode(strImagePath) & "'  data-slno='" & System.Web.HttpUtility.HtmlEncode(Item("OIN_SLNO")) & "'>"
+                    strFilesTable &= "<tr " & strRowClass & " data-filename='" & System.Web.HttpUtility.HtmlEncode(strImagePath) & "'  data-slno='" & System.Web.HttpUtility.HtmlEncode(Item("OIN_SLNO")) & "'>"
 
-                    strFilename &= "<td>" & i & "<input type='hidden' id='hdnImgEditor_" & System.Web.HttpUtility.HtmlEncode(Item("OIN_SLNO")) & "' /> </td><td style='white-space: normal; word-break: break-word;'>" & System.Web.HttpUtility.HtmlEncode(Item("OIC_DESC")) & "</td>"
+                    strFilesTable &= "<td>" & i & "<input type='hidden' id='hdnImgEditor_" & System.Web.HttpUtility.HtmlEncode(Item("OIN_SLNO")) & "' /> </td><td style='white-space: normal; word-break: break-word;'>" & System.Web.HttpUtility.HtmlEncode(Item("OIC_DESC")) & "</td>"
                     If blnResized = False Then
-                        strFilename &= "<td><img data-orgwidth='" & strOrgWidth & "' data-orgheight='" _
-                                                           & strOrgHeigth & "' src='" & System.Web.HttpUtility.HtmlEncode(strImagePath) & "?" & DateTime.Now.Ticks.ToString() & "' "
+                        strFilesTable &= "<td><img data-orgwidth='" & strOrgWidth & "' data-orgheight='" _
+                                                           & strOrgHeight & "' src='" & System.Web.HttpUtility.HtmlEncode(strImagePath) & "?" & DateTime.Now.Ticks.ToString() & "' "
                     Else
-                        strFilename &= "<td><img data-orgwidth='" & strOrgWidth & "' data-orgheight='" _
-                                                           & strOrgHeigth & "' src='" & System.Web.HttpUtility.HtmlEncode(strImagePath) & "' "
+                        strFilesTable &= "<td><img data-orgwidth='" & strOrgWidth & "' data-orgheight='" _
+                                                           & strOrgHeight & "' src='" & System.Web.HttpUtility.HtmlEncode(strImagePath) & "' "
                     End If
-                    strFilename &= "style='float:left;width:40px;height:40px;vertical-align: middle;border: 1px solid #ccc4c4; padding: 3px; background-color: #f7f5f5;margin-right: 4px;' >"
-                    strFilename &= "<div style='float:left;white-space: normal; word-break: break-word;' class='ftpfile'>" & System.Web.HttpUtility.HtmlEncode(Item("OIC_FILENAME")) & "</div></td>"
-                    strFilename &= "<td><input type='button' id='btnadd' class='btnadd NewButton' value='Add' /></td>"
-                    strFilename &= "</tr>"
+                    strFilesTable &= "style='float:left;width:40px;height:40px;vertical-align: middle;border: 1px solid #ccc4c4; padding: 3px; background-color: #f7f5f5;margin-right: 4px;' >"
+                    strFilesTable &= "<div style='float:left;white-space: normal; word-break: break-word;' class='ftpfile'>" & System.Web.HttpUtility.HtmlEncode(Item("OIC_FILENAME")) & "</div></td>"
+                    strFilesTable &= "<td><input type='button' id='btnadd' class='btnadd NewButton' value='Add' /></td>"
+                    strFilesTable &= "</tr>"
                 Next
                 If File.Exists(tempImage & ".png") Then File.Delete(tempImage & ".png")
                 If File.Exists(tempImage & "ORG.png") Then File.Delete(tempImage & "ORG.png")
             End If
-            strFilename &= "</tbody>"
-            strFilename &= "</table>"
-            divFilename.InnerHtml = strFilename
+            strFilesTable &= "</tbody>"
+            strFilesTable &= "</table>"
+            divFilename.InnerHtml = strFilesTable
 
             rptImage.DataSource = Nothing
             rptImage.DataBind()

@@ -19,8 +19,8 @@ Partial Class EMR_OperationNotes
         Dim objOPNotesDto As New Cylaza.Mediware.CAS.Core.OperationNotesDto
         Dim objOPNotesBLL As New OperationNotesBLL
         Dim objGenClass As New GenFunction
-        Dim CurDate As DateTime
-        Dim DtTime As DateTime
+        Dim EndTime As DateTime
+        Dim StartTime As DateTime
         Dim NullDate As Nullable(Of DateTime)
         Dim saveStatus As Long
         Dim objOPProcDtoList As New List(Of OPProceduresDto)
@@ -82,14 +82,14 @@ Partial Class EMR_OperationNotes
 
 
             If TxtStartDate.Value <> "" Then
-                objGenClass.ConvertToDate(TxtStartDate.Value, DtTime, "dd/MM/yyyy hh:mm tt")
-                objOPNotesDto.OTSTARTTIME = DtTime
+                objGenClass.ConvertToDate(TxtStartDate.Value, StartTime, "dd/MM/yyyy hh:mm tt")
+                objOPNotesDto.OTSTARTTIME = StartTime
             Else
                 objOPNotesDto.OTSTARTTIME = NullDate
             End If
             If TxtEndDate.Value <> "" Then
-                objGenClass.ConvertToDate(TxtEndDate.Value, CurDate, "dd/MM/yyyy hh:mm tt")
-                objOPNotesDto.OTENDTIME = CurDate
+                objGenClass.ConvertToDate(TxtEndDate.Value, EndTime, "dd/MM/yyyy hh:mm tt")
+                objOPNotesDto.OTENDTIME = EndTime
             Else
                 objOPNotesDto.OTENDTIME = NullDate
             End If
@@ -186,13 +186,13 @@ Partial Class EMR_OperationNotes
             '==Assitant List
             Dim assistantRpt As Repeater = RptAssistants
             For lD As Integer = 0 To RptAssistants.Items.Count - 1
-                Dim objassitsantList As New OPNotesAssistDto
-                objassitsantList.slno = lD
-                objassitsantList.asst_code = CType(assistantRpt.Items.Item(lD).FindControl("rptAssistantsCode"), HtmlInputHidden).Value
-                objassitsantList.asst_name = CType(assistantRpt.Items.Item(lD).FindControl("lblAssistants"), Label).Text
-                objassitsantList.SURGASST = 3
-                objassitsantList.us_code = objOPNotesDto.US_CODE
-                objOpNotesAssistDtoList.Add(objassitsantList)
+                Dim objAssistantList As New OPNotesAssistDto
+                objAssistantList.slno = lD
+                objAssistantList.asst_code = CType(assistantRpt.Items.Item(lD).FindControl("rptAssistantsCode"), HtmlInputHidden).Value
+                objAssistantList.asst_name = CType(assistantRpt.Items.Item(lD).FindControl("lblAssistants"), Label).Text
+                objAssistantList.SURGASST = 3
+                objAssistantList.us_code = objOPNotesDto.US_CODE
+                objOpNotesAssistDtoList.Add(objAssistantList)
             Next lD
             assistantRpt = Nothing
 
@@ -262,7 +262,7 @@ Partial Class EMR_OperationNotes
                 objImplantsList.IMPLANT_CODE = CType(ImplantsRpt.Items.Item(lD).FindControl("rptImplantsCode"), HtmlInputHidden).Value
                 objImplantsList.itc_desc = CType(ImplantsRpt.Items.Item(lD).FindControl("lblImplants"), Label).Text.Replace("'", "''")
                 objImplantsList.SIZES = CType(ImplantsRpt.Items.Item(lD).FindControl("LblImplantsSize"), Label).Text.Replace("'", "''")
-                objImplantsList.ImpalntsNo = CType(ImplantsRpt.Items.Item(lD).FindControl("LblImplantsNo"), Label).Text.Replace("'", "''")
+                objImplantsList.ImplantsNo = CType(ImplantsRpt.Items.Item(lD).FindControl("LblImplantsNo"), Label).Text.Replace("'", "''")
                 objImplantsList.us_code = objOPNotesDto.US_CODE
                 objOPNOtesImplantsDtoList.Add(objImplantsList)
             Next lD

@@ -32,7 +32,7 @@ Partial Class EMR_OperationNotes
         If Not DoCode = "" Then
             DoCode = DoCode.Replace("""", "'")
             DoCode = DoCode.Replace(",", "','")
-            tblTemplates = Templates.GeOpNotesDPCode(DoCode)
+            tblTemplates = Templates.GetOpNotesDPCode(DoCode)
             Dim i As Integer
             If tblTemplates.Rows.Count > 0 Then
                 For Each row In tblTemplates.Rows
@@ -108,7 +108,7 @@ Partial Class EMR_OperationNotes
     Protected Sub btnRowClick_Click(sender As Object, e As System.EventArgs) Handles btnRowClick.Click
         Dim _genFn As New GenFunction
         Dim diffdate As Date
-        Dim dd As Integer
+        Dim sameDay As Integer
         Dim diff As Double
         Dim surDate As Date
 
@@ -121,7 +121,7 @@ Partial Class EMR_OperationNotes
         Dim chkbox As HtmlInputCheckBox
         Dim dtEndtime As String
         For i = 0 To RptTestStatusMainList.Items.Count - 1
-            dd = 0
+            sameDay = 0
             diff = 0
             chkbox = CType(RptTestStatusMainList.Items(i).FindControl("checkSur"), HtmlInputCheckBox)
             If chkbox.Checked Then
@@ -134,12 +134,12 @@ Partial Class EMR_OperationNotes
                         _genFn.ConvertToDate(hdnMindte.Value, surDate, "dd/MM/yyyy hh:mm:ss tt")
                         surDate = surDate.Date
                         If diffdate = surDate Then
-                            dd = 1
+                            sameDay = 1
                         Else
                             diff = Abs(DateDiff("h", surDate, diffdate))
                         End If
                     Else
-                        dd = 1
+                        sameDay = 1
                         hdnMindte.Value = dtEndtime
                         hdnMaxdte.Value = dtEndtime
                     End If
@@ -165,7 +165,7 @@ Partial Class EMR_OperationNotes
                         End If
                     End If
                 End If
-                If dd = 1 Then
+                If sameDay = 1 Then
                     diff = 0
                 End If
                 If diff > 24 Then
@@ -190,8 +190,8 @@ Partial Class EMR_OperationNotes
             Dim surgeryDate As Date
             Dim strstarttime As String = ""
             Dim strendtime As String = ""
-            Dim black As Integer = 0
-            Dim dblCount As Integer = 0
+            Dim noStartTime As Integer = 0
+            Dim tickedCount As Integer = 0
             For i = 0 To RptTestStatusMainList.Items.Count - 1
                 Dim chkbox As HtmlInputCheckBox
                 chkbox = CType(RptTestStatusMainList.Items(i).FindControl("checkSur"), HtmlInputCheckBox)
@@ -202,9 +202,9 @@ Partial Class EMR_OperationNotes
                         _genFn.RunScript(Me, "$('#" & hdnchkid.Value & "').attr('checked',false);", False)
                     Else
                         Dim strstarttimenew = CType(RptTestStatusMainList.Items(i).FindControl("hdnStarttime"), HtmlInputHidden).Value.ToString
-                        dblCount = dblCount + 1
+                        tickedCount = tickedCount + 1
                         If strstarttimenew = "" Then
-                            black = 1
+                            noStartTime = 1
                         Else
 
                             Dim startNew As Date, startSoFar As Date
@@ -242,9 +242,9 @@ Partial Class EMR_OperationNotes
                 End If
             Next
             strendtime = hdnMaxdte.Value
-            If black = 1 Then
+            If noStartTime = 1 Then
                 strstarttime = ""
-                If dblCount = 1 Then
+                If tickedCount = 1 Then
                     strendtime = ""
                 End If
             End If
@@ -393,13 +393,13 @@ Partial Class EMR_OperationNotes
             Dim dtProcedureLog As New DataTable
             dtProcedureLog.Columns.Add("SRC_DESC")
             dtProcedureLog.Columns.Add("SR_CODE")
-            Dim lblSurgen As New Label
-            Dim HidSurgeonSRCode As New HtmlInputHidden
+            Dim lblProcedure As New Label
+            Dim HidProcdCode As New HtmlInputHidden
             For i = 0 To rptProcedure.Items.Count - 1
-                lblSurgen = CType(rptProcedure.Items(i).FindControl("lblProcedure"), Label)
-                HidSurgeonSRCode = CType(rptProcedure.Items(i).FindControl("HidProcdCode"), HtmlInputHidden)
-                If Not HidSurgeonSRCode.Value = e.CommandArgument.ToString Then
-                    dtProcedureLog.Rows.Add(lblSurgen.Text, HidSurgeonSRCode.Value)
+                lblProcedure = CType(rptProcedure.Items(i).FindControl("lblProcedure"), Label)
+                HidProcdCode = CType(rptProcedure.Items(i).FindControl("HidProcdCode"), HtmlInputHidden)
+                If Not HidProcdCode.Value = e.CommandArgument.ToString Then
+                    dtProcedureLog.Rows.Add(lblProcedure.Text, HidProcdCode.Value)
                 End If
             Next
             If dtProcedureLog.Rows.Count > 0 Then
@@ -414,9 +414,9 @@ Partial Class EMR_OperationNotes
     End Sub
     ' Add new row to the surgeon grid
     Private Function AddSurgeon() As Boolean
-        Dim dtProcedureLog As New DataTable
-        dtProcedureLog.Columns.Add("DOC_NAME")
-        dtProcedureLog.Columns.Add("DO_CODE")
+        Dim dtSurgeons As New DataTable
+        dtSurgeons.Columns.Add("DOC_NAME")
+        dtSurgeons.Columns.Add("DO_CODE")
         Dim lblSurgeon As New Label
         Dim rptSurgeonCode As New HtmlInputHidden
         For i = 0 To rptSurgeon.Items.Count - 1
@@ -426,25 +426,25 @@ Partial Class EMR_OperationNotes
                 RunScript("ShowError('Warning','Surgeon Already Selected');", False)
                 Return False
             End If
-            dtProcedureLog.Rows.Add(lblSurgeon.Text, rptSurgeonCode.Value)
+            dtSurgeons.Rows.Add(lblSurgeon.Text, rptSurgeonCode.Value)
 
         Next
         If Not TxtSurgeon.Value.Trim = "" Then
-            dtProcedureLog.Rows.Add(TxtSurgeon.Value.Trim, hidSurgenCode.Value)
+            dtSurgeons.Rows.Add(TxtSurgeon.Value.Trim, hidSurgenCode.Value)
         Else
             RunScript("ShowError('Warning','Enter Valid Surgeon Name.');", False)
             Return False
         End If
 
-        rptSurgeon.DataSource = dtProcedureLog
+        rptSurgeon.DataSource = dtSurgeons
         rptSurgeon.DataBind()
         Return True
 
     End Function
     Private Function AddAssistants() As Boolean
-        Dim dtProcedureLog As New DataTable
-        dtProcedureLog.Columns.Add("DOC_NAME")
-        dtProcedureLog.Columns.Add("DO_CODE")
+        Dim dtAssistants As New DataTable
+        dtAssistants.Columns.Add("DOC_NAME")
+        dtAssistants.Columns.Add("DO_CODE")
         Dim lblAssistants As New Label
         Dim rptAssistantsCode As New HtmlInputHidden
         For i = 0 To RptAssistants.Items.Count - 1
@@ -454,17 +454,17 @@ Partial Class EMR_OperationNotes
                 RunScript("ShowError('Warning','Assistant Already Selected');", False)
                 Return False
             End If
-            dtProcedureLog.Rows.Add(lblAssistants.Text, rptAssistantsCode.Value)
+            dtAssistants.Rows.Add(lblAssistants.Text, rptAssistantsCode.Value)
 
         Next
         If Not TxtAssistants.Value.Trim = "" Then
-            dtProcedureLog.Rows.Add(TxtAssistants.Value.Trim, hidAssistantsCode.Value)
+            dtAssistants.Rows.Add(TxtAssistants.Value.Trim, hidAssistantsCode.Value)
         Else
             RunScript("ShowError('Warning','Enter Valid Assistant Name.');", False)
             Return False
         End If
 
-        RptAssistants.DataSource = dtProcedureLog
+        RptAssistants.DataSource = dtAssistants
         RptAssistants.DataBind()
         Return True
 

@@ -58,7 +58,7 @@ Namespace Cylaza.Mediware.CAS.Core
         Public Property IMPLANT_CODE As String
         Public Property itc_desc As String
         Public Property SIZES As String
-        Public Property ImpalntsNo As String
+        Public Property ImplantsNo As String
         Public Property us_code As String
     End Class
 

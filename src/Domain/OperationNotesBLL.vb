@@ -190,7 +190,7 @@ Namespace Cylaza.Mediware.CAS.Domain
             Next
             For Each item As OPNotesImplantsDto In If(note.OPNotesImplantsList, New List(Of OPNotesImplantsDto))
                 DataHelper.ExecuteNonQuery(connection, "INSERT INTO operation_note_implants (otnote_code, slno, implant_code, implant_desc, sizes, totalno, us_code) VALUES (@code, @slno, @im, @desc, @sizes, @no, @us)",
-                                           "code", code, "slno", item.slno, "im", item.IMPLANT_CODE, "desc", Text(item.itc_desc), "sizes", Text(item.SIZES), "no", Text(item.ImpalntsNo), "us", item.us_code)
+                                           "code", code, "slno", item.slno, "im", item.IMPLANT_CODE, "desc", Text(item.itc_desc), "sizes", Text(item.SIZES), "no", Text(item.ImplantsNo), "us", item.us_code)
             Next
             For Each item As OPProceduresDto In If(note.OPProcedureList, New List(Of OPProceduresDto))
                 DataHelper.ExecuteNonQuery(connection, "INSERT INTO operation_note_procedures (otnote_code, opn_slno, sr_code, sr_slno, us_code) VALUES (@code, @slno, @sr, @srslno, @us)",
@@ -222,7 +222,7 @@ Namespace Cylaza.Mediware.CAS.Domain
         End Function
 
         ''' <summary>The departments (Dp_code) of the doctors in the list.</summary>
-        Public Function GeOpNotesDPCode(ByVal doCodes As String) As DataTable
+        Public Function GetOpNotesDPCode(ByVal doCodes As String) As DataTable
             Return DataHelper.GetDataTable("SELECT DISTINCT dp_code FROM doctors WHERE do_code = ANY(@codes) ORDER BY dp_code", "codes", SplitCodes(doCodes))
         End Function
 
