@@ -18,7 +18,7 @@ Partial Class EMR_OperationNotes
     <WebMethod()> _
     Public Shared Function load_Templates(ByVal paramData As Dictionary(Of String, String)) As Dictionary(Of String, String)
 
-        Dim Templates As New OperationNotesBLL
+        Dim opNotes As New OperationNotesBLL
         Dim tblTemplates As New DataTable
         Dim strTemplates As New StringBuilder
         Dim iCount As Int64 = 1
@@ -32,7 +32,7 @@ Partial Class EMR_OperationNotes
         If Not DoCode = "" Then
             DoCode = DoCode.Replace("""", "'")
             DoCode = DoCode.Replace(",", "','")
-            tblTemplates = Templates.GetOpNotesDPCode(DoCode)
+            tblTemplates = opNotes.GetOpNotesDPCode(DoCode)
             Dim i As Integer
             If tblTemplates.Rows.Count > 0 Then
                 For Each row In tblTemplates.Rows
@@ -45,7 +45,7 @@ Partial Class EMR_OperationNotes
 
 
             End If
-            tblTemplates = Templates.GetOperationNotesTemplates(OpprocedureType, strDPCodes)
+            tblTemplates = opNotes.GetOperationNotesTemplates(OpprocedureType, strDPCodes)
 
             If tblTemplates.Rows.Count > 0 Then
                 strTemplates.Append("<div class='ClsTemplateHead' id='DivTemplateHead' align='center'>" + strHead + "<img src='../img/boxclose.png' alt='' class='TemplateClose' /></div>")
