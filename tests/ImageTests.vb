@@ -2,7 +2,7 @@ Imports System.Drawing
 Imports System.Net
 Imports System.Text.RegularExpressions
 
-''' <summary>Job 8: template and patient images, drawn images saved by FTP, and SetImage.</summary>
+''' <summary>Template and patient images, drawn images saved by FTP, and SetImage.</summary>
 Public Class ImageTests
 
     Private Const Ftp As String = "ftp://127.0.0.1:2121"

@@ -1,4 +1,4 @@
-''' <summary>Job 6: the team and item lists, added to and removed from on the page.</summary>
+''' <summary>The team and item lists, added to and removed from on the page.</summary>
 Public Class ItemListTests
 
     ''' <summary>Each list: repeater, add button, label id, then the fields of one entry (name box, code box, ...).</summary>

@@ -1,4 +1,4 @@
-''' <summary>Jobs 2 to 5: saving, picking, new, cancel, delete and templates.</summary>
+''' <summary>Saving, picking, new, cancel, delete and templates.</summary>
 Public Class NoteLifecycleTests
 
     Private ReadOnly doctor As String() = NewDoctor()

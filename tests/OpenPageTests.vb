@@ -1,6 +1,6 @@
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-''' <summary>Job 1: opening the page.</summary>
+''' <summary>Opening the page.</summary>
 Public Class OpenPageTests
 
     Private Shared Function NewId() As Integer

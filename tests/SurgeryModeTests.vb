@@ -1,4 +1,4 @@
-''' <summary>Job 7: surgery mode (Surgery=Y), where the patient's surgery list fills the note.</summary>
+''' <summary>Surgery mode (Surgery=Y), where the patient's surgery list fills the note.</summary>
 Public Class SurgeryModeTests
 
     Private ReadOnly doctor As String() = NewDoctor()
