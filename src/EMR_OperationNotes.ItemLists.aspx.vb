@@ -37,8 +37,8 @@ Partial Class EMR_OperationNotes
             Dim dt As New DataTable
             dt.Columns.Add("DOC_NAME")
             dt.Columns.Add("DO_CODE")
-            Dim lbl As New Label
-            Dim HidID As New HtmlInputHidden
+            Dim lbl As Label
+            Dim HidID As HtmlInputHidden
             For i As Integer = 0 To rptSurgeon.Items.Count - 1
                 lbl = rptSurgeon.Items.Item(i).FindControl("lblSurgeon")
                 HidID = rptSurgeon.Items.Item(i).FindControl("rptSurgeonCode")
@@ -62,8 +62,8 @@ Partial Class EMR_OperationNotes
             Dim dt As New DataTable
             dt.Columns.Add("DOC_NAME")
             dt.Columns.Add("DO_CODE")
-            Dim lbl As New Label
-            Dim HidID As New HtmlInputHidden
+            Dim lbl As Label
+            Dim HidID As HtmlInputHidden
             For i As Integer = 0 To RptAssistants.Items.Count - 1
                 lbl = RptAssistants.Items.Item(i).FindControl("lblAssistants")
                 HidID = RptAssistants.Items.Item(i).FindControl("rptAssistantsCode")
@@ -99,8 +99,8 @@ Partial Class EMR_OperationNotes
         Dim dt As New DataTable
         dt.Columns.Add("DOC_NAME")
         dt.Columns.Add("DO_CODE")
-        Dim lbl As New Label
-        Dim HidID As New HtmlInputHidden
+        Dim lbl As Label
+        Dim HidID As HtmlInputHidden
         For i As Integer = 0 To RptScrub.Items.Count - 1
             lbl = RptScrub.Items.Item(i).FindControl("lblScrub")
             HidID = RptScrub.Items.Item(i).FindControl("rptScrubNurseCode")
@@ -126,8 +126,8 @@ Partial Class EMR_OperationNotes
         Dim dt As New DataTable
         dt.Columns.Add("DOC_NAME")
         dt.Columns.Add("DO_CODE")
-        Dim lbl As New Label
-        Dim HidID As New HtmlInputHidden
+        Dim lbl As Label
+        Dim HidID As HtmlInputHidden
         For i As Integer = 0 To RptCirc.Items.Count - 1
             lbl = RptCirc.Items.Item(i).FindControl("lblCirc")
             HidID = RptCirc.Items.Item(i).FindControl("rptCirculatingCode")
@@ -167,8 +167,8 @@ Partial Class EMR_OperationNotes
             Dim dt As New DataTable
             dt.Columns.Add("DOC_NAME")
             dt.Columns.Add("DO_CODE")
-            Dim lbl As New Label
-            Dim HidID As New HtmlInputHidden
+            Dim lbl As Label
+            Dim HidID As HtmlInputHidden
             For i As Integer = 0 To RptScrub.Items.Count - 1
                 lbl = RptScrub.Items.Item(i).FindControl("lblScrub")
                 HidID = RptScrub.Items.Item(i).FindControl("rptScrubNurseCode")
@@ -191,8 +191,8 @@ Partial Class EMR_OperationNotes
             Dim dt As New DataTable
             dt.Columns.Add("DOC_NAME")
             dt.Columns.Add("DO_CODE")
-            Dim lbl As New Label
-            Dim HidID As New HtmlInputHidden
+            Dim lbl As Label
+            Dim HidID As HtmlInputHidden
             For i As Integer = 0 To RptCirc.Items.Count - 1
                 lbl = RptCirc.Items.Item(i).FindControl("lblCirc")
                 HidID = RptCirc.Items.Item(i).FindControl("rptCirculatingCode")
@@ -214,8 +214,8 @@ Partial Class EMR_OperationNotes
         Dim dt As New DataTable
         dt.Columns.Add("DOC_NAME")
         dt.Columns.Add("DO_CODE")
-        Dim lbl As New Label
-        Dim HidID As New HtmlInputHidden
+        Dim lbl As Label
+        Dim HidID As HtmlInputHidden
         For i As Integer = 0 To RptAnaesthasiologist.Items.Count - 1
             lbl = RptAnaesthasiologist.Items.Item(i).FindControl("lblAnaesthasiologist")
             HidID = RptAnaesthasiologist.Items.Item(i).FindControl("rptAnaesthasiologistCode")
@@ -241,8 +241,8 @@ Partial Class EMR_OperationNotes
         Dim dt As New DataTable
         dt.Columns.Add("DOC_NAME")
         dt.Columns.Add("DO_CODE")
-        Dim lbl As New Label
-        Dim HidID As New HtmlInputHidden
+        Dim lbl As Label
+        Dim HidID As HtmlInputHidden
         For i As Integer = 0 To RptAnaesthasia.Items.Count - 1
             lbl = RptAnaesthasia.Items.Item(i).FindControl("lblAnaesthasia")
             HidID = RptAnaesthasia.Items.Item(i).FindControl("rptAnaesthasiaCode")
@@ -291,8 +291,8 @@ Partial Class EMR_OperationNotes
             Dim dt As New DataTable
             dt.Columns.Add("DOC_NAME")
             dt.Columns.Add("DO_CODE")
-            Dim lbl As New Label
-            Dim HidID As New HtmlInputHidden
+            Dim lbl As Label
+            Dim HidID As HtmlInputHidden
             For i As Integer = 0 To RptAnaesthasia.Items.Count - 1
                 lbl = RptAnaesthasia.Items.Item(i).FindControl("lblAnaesthasia")
                 HidID = RptAnaesthasia.Items.Item(i).FindControl("rptAnaesthasiaCode")
@@ -315,8 +315,8 @@ Partial Class EMR_OperationNotes
             Dim dt As New DataTable
             dt.Columns.Add("DOC_NAME")
             dt.Columns.Add("DO_CODE")
-            Dim lbl As New Label
-            Dim HidID As New HtmlInputHidden
+            Dim lbl As Label
+            Dim HidID As HtmlInputHidden
             For i As Integer = 0 To RptAnaesthasiologist.Items.Count - 1
                 lbl = RptAnaesthasiologist.Items.Item(i).FindControl("lblAnaesthasiologist")
                 HidID = RptAnaesthasiologist.Items.Item(i).FindControl("rptAnaesthasiologistCode")
@@ -340,10 +340,10 @@ Partial Class EMR_OperationNotes
         dt.Columns.Add("WO_CODE")
         dt.Columns.Add("SM_DESC")
         dt.Columns.Add("SM_CODE")
-        Dim lbl As New Label
-        Dim HidID As New HtmlInputHidden
-        Dim lblS As New Label
-        Dim HidIDS As New HtmlInputHidden
+        Dim lbl As Label
+        Dim HidID As HtmlInputHidden
+        Dim lblS As Label
+        Dim HidIDS As HtmlInputHidden
 
         For i As Integer = 0 To RptWound.Items.Count - 1
             lbl = RptWound.Items.Item(i).FindControl("lblWound")
@@ -387,10 +387,10 @@ Partial Class EMR_OperationNotes
         dt.Columns.Add("IMPLANT_CODE")
         dt.Columns.Add("SIZES")
         dt.Columns.Add("TOTALNO")
-        Dim lbl As New Label
-        Dim HidID As New HtmlInputHidden
-        Dim lblSize As New Label
-        Dim lblNo As New Label
+        Dim lbl As Label
+        Dim HidID As HtmlInputHidden
+        Dim lblSize As Label
+        Dim lblNo As Label
 
         For i As Integer = 0 To RptImplants.Items.Count - 1
             lbl = RptImplants.Items.Item(i).FindControl("lblImplants")

@@ -401,11 +401,11 @@ Partial Public Class EMR_OperationNotes
             dtimp.Columns.Add("TOTALNO")
 
 
-            Dim RptLblImplants As New Label
-            Dim RptLblImpCode As New HtmlInputHidden
+            Dim RptLblImplants As Label
+            Dim RptLblImpCode As HtmlInputHidden
 
-            Dim LblImplantsSize As New Label
-            Dim rptImplantsNo As New Label
+            Dim LblImplantsSize As Label
+            Dim rptImplantsNo As Label
             For i As Integer = 0 To RptImplants.Items.Count - 1
                 RptLblImplants = DirectCast(RptImplants.Items(i).FindControl("lblImplants"), Label)
                 RptLblImpCode = DirectCast(RptImplants.Items(i).FindControl("rptImplantsCode"), HtmlInputHidden)
@@ -436,10 +436,10 @@ Partial Public Class EMR_OperationNotes
             dtwound.Columns.Add("SM_CODE")
 
 
-            Dim RptLblWound As New Label
-            Dim RptLblWoundCode As New HtmlInputHidden
-            Dim RptLblStuture As New Label
-            Dim RptLblStutureCode As New HtmlInputHidden
+            Dim RptLblWound As Label
+            Dim RptLblWoundCode As HtmlInputHidden
+            Dim RptLblStuture As Label
+            Dim RptLblStutureCode As HtmlInputHidden
 
             For i As Integer = 0 To RptWound.Items.Count - 1
                 RptLblWound = DirectCast(RptWound.Items(i).FindControl("lblWound"), Label)

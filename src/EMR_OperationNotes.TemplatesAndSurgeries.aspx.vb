@@ -352,8 +352,8 @@ Partial Class EMR_OperationNotes
         Dim dtProcedureLog As New DataTable
         dtProcedureLog.Columns.Add("SRC_DESC")
         dtProcedureLog.Columns.Add("SR_CODE")
-        Dim lblProcedure As New Label
-        Dim HidProcdCode As New HtmlInputHidden
+        Dim lblProcedure As Label
+        Dim HidProcdCode As HtmlInputHidden
         For i = 0 To rptProcedure.Items.Count - 1
             lblProcedure = CType(rptProcedure.Items(i).FindControl("lblProcedure"), Label)
             HidProcdCode = CType(rptProcedure.Items(i).FindControl("HidProcdCode"), HtmlInputHidden)
@@ -393,8 +393,8 @@ Partial Class EMR_OperationNotes
             Dim dtProcedureLog As New DataTable
             dtProcedureLog.Columns.Add("SRC_DESC")
             dtProcedureLog.Columns.Add("SR_CODE")
-            Dim lblProcedure As New Label
-            Dim HidProcdCode As New HtmlInputHidden
+            Dim lblProcedure As Label
+            Dim HidProcdCode As HtmlInputHidden
             For i = 0 To rptProcedure.Items.Count - 1
                 lblProcedure = CType(rptProcedure.Items(i).FindControl("lblProcedure"), Label)
                 HidProcdCode = CType(rptProcedure.Items(i).FindControl("HidProcdCode"), HtmlInputHidden)
@@ -417,8 +417,8 @@ Partial Class EMR_OperationNotes
         Dim dtSurgeons As New DataTable
         dtSurgeons.Columns.Add("DOC_NAME")
         dtSurgeons.Columns.Add("DO_CODE")
-        Dim lblSurgeon As New Label
-        Dim rptSurgeonCode As New HtmlInputHidden
+        Dim lblSurgeon As Label
+        Dim rptSurgeonCode As HtmlInputHidden
         For i = 0 To rptSurgeon.Items.Count - 1
             lblSurgeon = CType(rptSurgeon.Items(i).FindControl("lblSurgeon"), Label)
             rptSurgeonCode = CType(rptSurgeon.Items(i).FindControl("rptSurgeonCode"), HtmlInputHidden)
@@ -445,8 +445,8 @@ Partial Class EMR_OperationNotes
         Dim dtAssistants As New DataTable
         dtAssistants.Columns.Add("DOC_NAME")
         dtAssistants.Columns.Add("DO_CODE")
-        Dim lblAssistants As New Label
-        Dim rptAssistantsCode As New HtmlInputHidden
+        Dim lblAssistants As Label
+        Dim rptAssistantsCode As HtmlInputHidden
         For i = 0 To RptAssistants.Items.Count - 1
             lblAssistants = CType(RptAssistants.Items(i).FindControl("lblAssistants"), Label)
             rptAssistantsCode = CType(RptAssistants.Items(i).FindControl("rptAssistantsCode"), HtmlInputHidden)

@@ -11,7 +11,6 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlRemarksEntries() As HtmlGenericControl
-            Dim result As HtmlGenericControl
             Dim ctrl As New HtmlGenericControl("div")
             RemarksEntries = ctrl
             ctrl.TemplateControl = Me
@@ -94,13 +93,11 @@ Namespace ASP
             bodiesText = __BuildControlTxtBodies()
             parser.AddParsedSubObject(bodiesText)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                        </td>" & vbCrLf & "                                    </tr>" & vbCrLf & "                                </table>" & vbCrLf & "                            "))
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControltxtRemarks() As HtmlTextArea
-            Dim result As HtmlTextArea
             Dim ctrl As New HtmlTextArea()
             txtRemarks = ctrl
             ctrl.TemplateControl = Me
@@ -108,8 +105,7 @@ Namespace ASP
             ctrl.ID = "txtRemarks"
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("maxlength", "4000")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "height: 160px; width: 96%")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode()>
@@ -128,22 +124,18 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control152() As AsyncPostBackTrigger
-            Dim result As AsyncPostBackTrigger
             Dim trigger As New AsyncPostBackTrigger()
             trigger.ControlID = "BtnSave"
             trigger.EventName = "ServerClick"
-            result = trigger
-            Return result
+            Return trigger
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control153() As AsyncPostBackTrigger
-            Dim result As AsyncPostBackTrigger
             Dim trigger As New AsyncPostBackTrigger()
             trigger.ControlID = "BtnNew"
             trigger.EventName = "ServerClick"
-            result = trigger
-            Return result
+            Return trigger
         End Function
 
         <DebuggerNonUserCode()>
@@ -156,20 +148,17 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlUpdatePanel5() As UpdatePanel
-            Dim result As UpdatePanel
             Dim panel As New UpdatePanel()
             UpdatePanel5 = panel
             panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control150))
             panel.ID = "UpdatePanel5"
             TryCast(CObj(panel), IAttributeAccessor)?.SetAttribute("style", "width: 97%;")
             __BuildControl__control151(panel.Triggers)
-            result = panel
-            Return result
+            Return panel
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControltab5() As HtmlGenericControl
-            Dim result As HtmlGenericControl
             Dim ctrl As New HtmlGenericControl("div")
             tab5 = ctrl
             ctrl.ID = "tab5"
@@ -180,24 +169,20 @@ Namespace ASP
             contentPanel = __BuildControlUpdatePanel5()
             parser.AddParsedSubObject(contentPanel)
             parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control156() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As New HtmlTableCell("td")
             DirectCast(cell, IAttributeAccessor).SetAttribute("style", "width: 30%;")
             Dim parser As IParserAccessor = cell
             parser.AddParsedSubObject(New LiteralControl("Operative Procedure" & vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControltxtProcOpProcedure() As HtmlTextArea
-            Dim result As HtmlTextArea
             Dim ctrl As New HtmlTextArea()
             txtProcOpProcedure = ctrl
             ctrl.Name = "txtProcOpProcedure"
@@ -206,13 +191,11 @@ Namespace ASP
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "height: 55px; width: 82%")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("class", "Dictionary ")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("data-templtype", "OPPROCEDURE")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control157() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As New HtmlTableCell("td")
             DirectCast(cell, IAttributeAccessor).SetAttribute("style", "width: 70%;")
             Dim textArea As HtmlTextArea
@@ -221,8 +204,7 @@ Namespace ASP
             textArea = __BuildControltxtProcOpProcedure()
             parser.AddParsedSubObject(textArea)
             parser.AddParsedSubObject(New LiteralControl("</textarea>" & vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
@@ -235,30 +217,25 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlTr1() As HtmlTableRow
-            Dim result As HtmlTableRow
             Dim row As New HtmlTableRow()
             Tr1 = row
             row.TemplateControl = Me
             row.ID = "Tr1"
             __BuildControl__control155(row.Cells)
-            result = row
-            Return result
+            Return row
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control159() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As New HtmlTableCell("td")
             DirectCast(cell, IAttributeAccessor).SetAttribute("style", "width: 30%;")
             Dim parser As IParserAccessor = cell
             parser.AddParsedSubObject(New LiteralControl("Description" & vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControltxtProcSurgeryDescription() As HtmlTextArea
-            Dim result As HtmlTextArea
             Dim ctrl As New HtmlTextArea()
             txtProcSurgeryDescription = ctrl
             ctrl.Name = "txtProcSurgeryDescription"
@@ -266,13 +243,11 @@ Namespace ASP
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("maxlength", "4000")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "height: 136px; width: 82%")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("class", "Dictionary")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control160() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As New HtmlTableCell("td")
             DirectCast(cell, IAttributeAccessor).SetAttribute("style", "width: 70%;")
             Dim textArea As HtmlTextArea
@@ -281,8 +256,7 @@ Namespace ASP
             textArea = __BuildControltxtProcSurgeryDescription()
             parser.AddParsedSubObject(textArea)
             parser.AddParsedSubObject(New LiteralControl("</textarea>" & vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
@@ -295,19 +269,16 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlTr2() As HtmlTableRow
-            Dim result As HtmlTableRow
             Dim row As New HtmlTableRow()
             Tr2 = row
             row.TemplateControl = Me
             row.ID = "Tr2"
             __BuildControl__control158(row.Cells)
-            result = row
-            Return result
+            Return row
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControltxtProcPostOpDiagnosis() As HtmlTextArea
-            Dim result As HtmlTextArea
             Dim ctrl As New HtmlTextArea()
             txtProcPostOpDiagnosis = ctrl
             ctrl.TemplateControl = Me
@@ -317,24 +288,20 @@ Namespace ASP
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "height: 135px; width: 82%")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("class", "Dictionary EnableTemplate EMRTemplate")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("data-templtype", "OPDIAG")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control162() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As New HtmlTableCell("td")
             DirectCast(cell, IAttributeAccessor).SetAttribute("style", "width: 30%;")
             Dim parser As IParserAccessor = cell
             parser.AddParsedSubObject(New LiteralControl("Operative Findings" & vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlTxtProcOpFindings() As HtmlTextArea
-            Dim result As HtmlTextArea
             Dim ctrl As New HtmlTextArea()
             TxtProcOpFindings = ctrl
             ctrl.Name = "TxtProcOpFindings"
@@ -343,13 +310,11 @@ Namespace ASP
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "height: 136px; width: 82%")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("class", "Dictionary EnableTemplate EMRTemplate")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("data-templtype", "OPERFINDINGS")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control163() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As New HtmlTableCell("td")
             DirectCast(cell, IAttributeAccessor).SetAttribute("style", "width: 70%;")
             Dim textArea As HtmlTextArea
@@ -358,8 +323,7 @@ Namespace ASP
             textArea = __BuildControlTxtProcOpFindings()
             parser.AddParsedSubObject(textArea)
             parser.AddParsedSubObject(New LiteralControl("</textarea>" & vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
@@ -372,19 +336,16 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlTr3() As HtmlTableRow
-            Dim result As HtmlTableRow
             Dim row As New HtmlTableRow()
             Tr3 = row
             row.TemplateControl = Me
             row.ID = "Tr3"
             __BuildControl__control161(row.Cells)
-            result = row
-            Return result
+            Return row
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControltxtPreOpDiagnosisFormat1() As HtmlTextArea
-            Dim result As HtmlTextArea
             Dim ctrl As New HtmlTextArea()
             txtPreOpDiagnosisFormat1 = ctrl
             ctrl.TemplateControl = Me
@@ -394,24 +355,20 @@ Namespace ASP
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "height: 136px; width: 82%")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("class", "Dictionary EnableTemplate EMRTemplate")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("data-templtype", "PREOPDIAG")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control165() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As New HtmlTableCell("td")
             DirectCast(cell, IAttributeAccessor).SetAttribute("style", "width: 30%;")
             Dim parser As IParserAccessor = cell
             parser.AddParsedSubObject(New LiteralControl("Post Operative Instructions" & vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControltxtpostopInstructions() As HtmlTextArea
-            Dim result As HtmlTextArea
             Dim ctrl As New HtmlTextArea()
             txtpostopInstructions = ctrl
             ctrl.Name = "txtpostopInstructions"
@@ -420,13 +377,11 @@ Namespace ASP
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("style", "height: 135px; width: 82%")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("class", "Dictionary EnableTemplate EMRTemplate")
             DirectCast(ctrl, IAttributeAccessor).SetAttribute("data-templtype", "POSTOPINSTRUCT")
-            result = ctrl
-            Return result
+            Return ctrl
         End Function
 
         <DebuggerNonUserCode()>
         Private Function __BuildControl__control166() As HtmlTableCell
-            Dim result As HtmlTableCell
             Dim cell As New HtmlTableCell("td")
             DirectCast(cell, IAttributeAccessor).SetAttribute("style", "width: 70%;")
             Dim textArea As HtmlTextArea
@@ -435,8 +390,7 @@ Namespace ASP
             textArea = __BuildControltxtpostopInstructions()
             parser.AddParsedSubObject(textArea)
             parser.AddParsedSubObject(New LiteralControl("</textarea>" & vbCrLf & "                                    "))
-            result = cell
-            Return result
+            Return cell
         End Function
 
         <DebuggerNonUserCode()>
@@ -449,14 +403,12 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlTr4() As HtmlTableRow
-            Dim result As HtmlTableRow
             Dim row As New HtmlTableRow()
             Tr4 = row
             row.TemplateControl = Me
             row.ID = "Tr4"
             __BuildControl__control164(row.Cells)
-            result = row
-            Return result
+            Return row
         End Function
 
         <DebuggerNonUserCode()>
@@ -490,14 +442,12 @@ Namespace ASP
 
         <DebuggerNonUserCode()>
         Private Function __BuildControlUpdatePanel8() As UpdatePanel
-            Dim result As UpdatePanel
             Dim panel As New UpdatePanel()
             UpdatePanel8 = panel
             panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf __BuildControl__control154))
             panel.ID = "UpdatePanel8"
             TryCast(CObj(panel), IAttributeAccessor)?.SetAttribute("style", "width: 100%;")
-            result = panel
-            Return result
+            Return panel
         End Function
 
     End Class

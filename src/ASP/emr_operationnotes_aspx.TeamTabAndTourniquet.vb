@@ -130,32 +130,26 @@ Partial Public Class emr_operationnotes_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildSaveTrigger() As AsyncPostBackTrigger
-        Dim result As AsyncPostBackTrigger
         Dim trigger As New AsyncPostBackTrigger()
         trigger.ControlID = "BtnSave"
         trigger.EventName = "ServerClick"
-        result = trigger
-        Return result
+        Return trigger
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildNewTrigger() As AsyncPostBackTrigger
-        Dim result As AsyncPostBackTrigger
         Dim trigger As New AsyncPostBackTrigger()
         trigger.ControlID = "BtnNew"
         trigger.EventName = "ServerClick"
-        result = trigger
-        Return result
+        Return trigger
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildCancelTrigger() As AsyncPostBackTrigger
-        Dim result As AsyncPostBackTrigger
         Dim trigger As New AsyncPostBackTrigger()
         trigger.ControlID = "BtnCancel"
         trigger.EventName = "ServerClick"
-        result = trigger
-        Return result
+        Return trigger
     End Function
 
     <DebuggerNonUserCode()>
@@ -170,20 +164,17 @@ Partial Public Class emr_operationnotes_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlUpdatePanel1() As UpdatePanel
-        Dim result As UpdatePanel
         Dim panel As New UpdatePanel()
         UpdatePanel1 = panel
         panel.ContentTemplate = New CompiledTemplateBuilder(New BuildTemplateMethod(AddressOf BuildUpdatePanel1Content))
         panel.ID = "UpdatePanel1"
         TryCast(CObj(panel), IAttributeAccessor)?.SetAttribute("style", "width: 100%;")
         BuildUpdatePanel1Triggers(panel.Triggers)
-        result = panel
-        Return result
+        Return panel
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControltab1() As HtmlGenericControl
-        Dim result As HtmlGenericControl
         Dim div As New HtmlGenericControl("div")
         tab1 = div
         div.ID = "tab1"
@@ -194,36 +185,30 @@ Partial Public Class emr_operationnotes_aspx
         panel = __BuildControlUpdatePanel1()
         parser.AddParsedSubObject(panel)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "            "))
-        result = div
-        Return result
+        Return div
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildTourniquetLabelCell() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "width: 15%;")
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(New LiteralControl("Tourniquet" & vbCrLf & "                                    "))
-        result = cell
-        Return result
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlOptTourniquetYes() As HtmlInputRadioButton
-        Dim result As HtmlInputRadioButton
         Dim radio As New HtmlInputRadioButton()
         OptTourniquetYes = radio
         radio.Name = "Tourniquet"
         CType(radio, IAttributeAccessor).SetAttribute("type", "radio")
         radio.ID = "OptTourniquetYes"
-        result = radio
-        Return result
+        Return radio
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildTourniquetYesCell() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "width: 6%;")
         Dim radio As HtmlInputRadioButton
@@ -232,25 +217,21 @@ Partial Public Class emr_operationnotes_aspx
         radio = __BuildControlOptTourniquetYes()
         parser.AddParsedSubObject(radio)
         parser.AddParsedSubObject(New LiteralControl("<label" & vbCrLf & "                                            for=""OptTourniquetYes"">Yes</label>" & vbCrLf & "                                    "))
-        result = cell
-        Return result
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlOptTourniquetNo() As HtmlInputRadioButton
-        Dim result As HtmlInputRadioButton
         Dim radio As New HtmlInputRadioButton()
         OptTourniquetNo = radio
         radio.Name = "Tourniquet"
         CType(radio, IAttributeAccessor).SetAttribute("type", "radio")
         radio.ID = "OptTourniquetNo"
-        result = radio
-        Return result
+        Return radio
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildTourniquetNoCell() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "width: 10%;")
         Dim radio As HtmlInputRadioButton
@@ -259,8 +240,7 @@ Partial Public Class emr_operationnotes_aspx
         radio = __BuildControlOptTourniquetNo()
         parser.AddParsedSubObject(radio)
         parser.AddParsedSubObject(New LiteralControl("<label" & vbCrLf & "                                            for=""OptTourniquetNo"">No</label>" & vbCrLf & "                                    "))
-        result = cell
-        Return result
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
@@ -275,11 +255,9 @@ Partial Public Class emr_operationnotes_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildTourniquetRow() As HtmlTableRow
-        Dim result As HtmlTableRow
         Dim row As New HtmlTableRow()
         BuildTourniquetCells(row.Cells)
-        result = row
-        Return result
+        Return row
     End Function
 
     <DebuggerNonUserCode()>
@@ -290,31 +268,26 @@ Partial Public Class emr_operationnotes_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlTblTourniquet() As HtmlTable
-        Dim result As HtmlTable
         Dim table As New HtmlTable()
         TblTourniquet = table
         table.TemplateControl = Me
         table.Width = "100%"
         table.ID = "TblTourniquet"
         BuildTourniquetRows(table.Rows)
-        result = table
-        Return result
+        Return table
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlChkDuration() As HtmlInputCheckBox
-        Dim result As HtmlInputCheckBox
         Dim check As New HtmlInputCheckBox()
         ChkDuration = check
         CType(check, IAttributeAccessor).SetAttribute("type", "checkbox")
         check.ID = "ChkDuration"
-        result = check
-        Return result
+        Return check
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildDurationCheckCell() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "width: 50%;")
         Dim check As HtmlInputCheckBox
@@ -323,13 +296,11 @@ Partial Public Class emr_operationnotes_aspx
         check = __BuildControlChkDuration()
         parser.AddParsedSubObject(check)
         parser.AddParsedSubObject(New LiteralControl("<label for=""ChkDuration"">Tourniquet" & vbCrLf & "                                    Duration</label>" & vbCrLf & "                                    "))
-        result = cell
-        Return result
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlTxtDuration() As HtmlInputText
-        Dim result As HtmlInputText
         Dim text As New HtmlInputText()
         TxtDuration = text
         CType(text, IAttributeAccessor).SetAttribute("type", "text")
@@ -338,13 +309,11 @@ Partial Public Class emr_operationnotes_aspx
         text.Disabled = True
         text.MaxLength = 4
         CType(text, IAttributeAccessor).SetAttribute("style", "width: 97%")
-        result = text
-        Return result
+        Return text
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildDurationTextCell() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "width: 50%;")
         Dim text As HtmlInputText
@@ -353,8 +322,7 @@ Partial Public Class emr_operationnotes_aspx
         text = __BuildControlTxtDuration()
         parser.AddParsedSubObject(text)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
-        result = cell
-        Return result
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
@@ -367,39 +335,32 @@ Partial Public Class emr_operationnotes_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildDurationRow() As HtmlTableRow
-        Dim result As HtmlTableRow
         Dim row As New HtmlTableRow()
         BuildDurationCells(row.Cells)
-        result = row
-        Return result
+        Return row
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildStartTournLabelCell() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "width: 54.5%;")
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(New LiteralControl("Start Tourniquet" & vbCrLf & "                                    "))
-        result = cell
-        Return result
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlTxtStartTourn() As HtmlInputText
-        Dim result As HtmlInputText
         Dim text As New HtmlInputText()
         TxtStartTourn = text
         CType(text, IAttributeAccessor).SetAttribute("type", "text")
         text.ID = "TxtStartTourn"
         CType(text, IAttributeAccessor).SetAttribute("style", "width: 97%;")
-        result = text
-        Return result
+        Return text
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildStartTournTextCell() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "width: 50%;")
         Dim text As HtmlInputText
@@ -408,8 +369,7 @@ Partial Public Class emr_operationnotes_aspx
         text = __BuildControlTxtStartTourn()
         parser.AddParsedSubObject(text)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
-        result = cell
-        Return result
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
@@ -422,39 +382,32 @@ Partial Public Class emr_operationnotes_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildStartTournRow() As HtmlTableRow
-        Dim result As HtmlTableRow
         Dim row As New HtmlTableRow()
         BuildStartTournCells(row.Cells)
-        result = row
-        Return result
+        Return row
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildEndTournLabelCell() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "width: 54.5%;")
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(New LiteralControl("End Tourniquet" & vbCrLf & "                                    "))
-        result = cell
-        Return result
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlTxtEndTourn() As HtmlInputText
-        Dim result As HtmlInputText
         Dim text As New HtmlInputText()
         TxtEndTourn = text
         CType(text, IAttributeAccessor).SetAttribute("type", "text")
         text.ID = "TxtEndTourn"
         CType(text, IAttributeAccessor).SetAttribute("style", "width: 97%")
-        result = text
-        Return result
+        Return text
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildEndTournTextCell() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "width: 50%;")
         Dim text As HtmlInputText
@@ -463,8 +416,7 @@ Partial Public Class emr_operationnotes_aspx
         text = __BuildControlTxtEndTourn()
         parser.AddParsedSubObject(text)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
-        result = cell
-        Return result
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
@@ -477,11 +429,9 @@ Partial Public Class emr_operationnotes_aspx
 
     <DebuggerNonUserCode()>
     Private Function BuildEndTournRow() As HtmlTableRow
-        Dim result As HtmlTableRow
         Dim row As New HtmlTableRow()
         BuildEndTournCells(row.Cells)
-        result = row
-        Return result
+        Return row
     End Function
 
     <DebuggerNonUserCode()>
@@ -496,7 +446,6 @@ Partial Public Class emr_operationnotes_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlTblTourniquetDurtn() As HtmlTable
-        Dim result As HtmlTable
         Dim table As New HtmlTable()
         TblTourniquetDurtn = table
         table.TemplateControl = Me
@@ -504,36 +453,30 @@ Partial Public Class emr_operationnotes_aspx
         CType(table, IAttributeAccessor).SetAttribute("class", "TableData")
         table.ID = "TblTourniquetDurtn"
         BuildTourniquetDurtnRows(table.Rows)
-        result = table
-        Return result
+        Return table
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildOtTableLabelCell() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "width: 50%;")
         Dim parser As IParserAccessor = cell
         parser.AddParsedSubObject(New LiteralControl("OT Table" & vbCrLf & "                                    "))
-        result = cell
-        Return result
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlCmbOttable() As HtmlSelect
-        Dim result As HtmlSelect
         Dim combo As New HtmlSelect()
         CmbOttable = combo
         combo.Name = "CmbOttable"
         combo.ID = "CmbOttable"
         CType(combo, IAttributeAccessor).SetAttribute("style", "width: 85%")
-        result = combo
-        Return result
+        Return combo
     End Function
 
     <DebuggerNonUserCode()>
     Private Function BuildOtTableSelectCell() As HtmlTableCell
-        Dim result As HtmlTableCell
         Dim cell As New HtmlTableCell("td")
         CType(cell, IAttributeAccessor).SetAttribute("style", "width: 50%;")
         Dim combo As HtmlSelect
@@ -542,8 +485,7 @@ Partial Public Class emr_operationnotes_aspx
         combo = __BuildControlCmbOttable()
         parser.AddParsedSubObject(combo)
         parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                    "))
-        result = cell
-        Return result
+        Return cell
     End Function
 
     <DebuggerNonUserCode()>
@@ -556,14 +498,12 @@ Partial Public Class emr_operationnotes_aspx
 
     <DebuggerNonUserCode()>
     Private Function __BuildControlTblTrOTTbl() As HtmlTableRow
-        Dim result As HtmlTableRow
         Dim row As New HtmlTableRow()
         TblTrOTTbl = row
         row.TemplateControl = Me
         row.ID = "TblTrOTTbl"
         BuildOtTableCells(row.Cells)
-        result = row
-        Return result
+        Return row
     End Function
 End Class
 End Namespace
